@@ -1,0 +1,13 @@
+Imports Support
+Imports Support.DataFiles
+
+Public Interface ITippingDataAdd
+
+    ''' <summary>
+    ''' Both calls take the file type. Records are added one at a time.
+    ''' </summary>
+    Sub ClearData(ByVal filetype As Global.Support.SharedSystemTypes.EFileTypes)
+    Sub AddRecordToData(ByVal filetype As Global.Support.SharedSystemTypes.EFileTypes,
+                        ByVal tippingCalibration As Global.Support.DataFiles.TipTableRecord.TippingCalibrationRecord)
+
+End Interface

@@ -1,0 +1,167 @@
+Imports TeldeVio.SharedSystemTypes
+Imports TeldeVio.Utilities
+
+Public Class TippingDataAccess
+  Implements ITippingDataAccess
+  Implements ITippingDataAdd
+
+#Region "Constructor"
+  ''' <summary>
+  ''' Each side holds one table per axle lock state. The inner arrays are sized in
+  ''' DimensionTipCalibrations.
+  ''' </summary>
+  Protected ReadOnly _oneWheelRailData(1)() As TippingRecords(Of TippingTableRecord)
+  Protected ReadOnly _twoWheelRailData(1) As TippingRecords(Of TippingTableRecord)
+  Protected ReadOnly _oneWheelRoadData(1)() As TippingRecords(Of TippingTableRecord)
+  Protected ReadOnly _stabilisersData(1) As TippingRecords(Of TippingTableRecord)
+
+
+  ''' <summary>
+  ''' The order matters: the inner arrays are Nothing until dimensioned, and
+  ''' CreateInstancesOfDataAndAccess fills them.
+  ''' </summary>
+  Public Sub New()
+    'Dimension the arrays into the right shape correct shape
+    Call Me.DimensionTipCalibrations()
+
+    'Create instances of the Chart and access objets
+    Call Me.CreateInstancesOfDataAndAccess()
+  End Sub
+
+  Private Sub DimensionTipCalibrations()
+    For cwt As ECwt = ECwt.NearSide To ECwt.OffSide
+      ReDim _oneWheelRailData(cwt)(EnumAxleLockState.flange - EnumAxleLockState.normal)
+      ReDim _oneWheelRoadData(cwt)(EnumAxleLockState.flange - EnumAxleLockState.drive)
+    Next
+  End Sub
+
+  Private Sub CreateInstancesOfDataAndAccess()
+    For cwt As ECwt = ECwt.NearSide To ECwt.OffSide
+      For axleLockState As EnumAxleLockState = EnumAxleLockState.normal To EnumAxleLockState.flange
+        ' The 3 matches the three keys from GetIndexesList (cant, gradient, slew).
+        _oneWheelRailData(cwt)(axleLockState) = New TippingRecords(Of TippingTableRecord)(3)
+      Next
+
+      _twoWheelRailData(cwt) = New TippingRecords(Of TippingTableRecord)(3)
+
+      'Only one variable axle for road (drive or flange or short)
+      For axleLockState As EnumAxleLockState = EnumAxleLockState.normal To EnumAxleLockState.short
+        _oneWheelRoadData(cwt)(axleLockState) = New TippingRecords(Of TippingTableRecord)(3)
+      Next
+
+      _stabilisersData(cwt) = New TippingRecords(Of TippingTableRecord)(3)
+    Next
+  End Sub
+
+#End Region
+
+#Region "Public Properties"
+
+  ReadOnly Property GetOneWheelRailDataAccess(ByVal cwt As ECwt, ByVal axleLock As EnumAxleLockState) As IGenericInterpolatorDataAccess Implements ITippingDataAccess.TippingOneWheelRailAccess
+    Get
+      Return _oneWheelRailData(cwt)(axleLock).TippingInterpolatorDataAccess
+    End Get
+  End Property
+  ReadOnly Property GetTwoWheelRailDataAccess(ByVal cwt As ECwt) As IGenericInterpolatorDataAccess Implements ITippingDataAccess.TippingTwoWheelRailAccess
+    Get
+      Return _twoWheelRailData(cwt).TippingInterpolatorDataAccess
+    End Get
+  End Property
+  ReadOnly Property GetOneWheelRoadDataAccess(ByVal cwt As ECwt, ByVal axleLock As EnumAxleLockState) As IGenericInterpolatorDataAccess Implements ITippingDataAccess.TippingOneWheelRoadAccess
+    Get
+      Return _oneWheelRoadData(cwt)(axleLock).TippingInterpolatorDataAccess
+    End Get
+  End Property
+  ReadOnly Property GetStabilisersDataAccess(ByVal cwt As ECwt) As IGenericInterpolatorDataAccess Implements ITippingDataAccess.TippingStabilisersAccess
+    Get
+      Return _stabilisersData(cwt).TippingInterpolatorDataAccess
+    End Get
+  End Property
+
+  ''' <summary>
+  ''' A rail-only file feeds the one-wheel rail, road and stabiliser tables for its side, so all
+  ''' three are cleared together. A two-wheel file clears only its own table. Any other file type
+  ''' clears nothing.
+  ''' </summary>
+  Public Sub ClearData(ByVal filetype As EFileTypes) Implements ITippingDataAdd.ClearData
+    'Clear data when the new file is the first of the series
+    Select Case filetype
+      Case EFileTypes.TippingRailOnlyNearSide
+        Call Me.ClearOneWheelRail(ECwt.NearSide)
+        Call Me.ClearRoad(ECwt.NearSide)
+        Call Me.ClearStabilisers(ECwt.NearSide)
+      Case EFileTypes.TippingTwoWheelOnRailNearSide
+        Call Me.ClearTwoWheel(ECwt.NearSide)
+      Case EFileTypes.TippingRailOnlyOffSide
+        Call Me.ClearOneWheelRail(ECwt.OffSide)
+        Call Me.ClearRoad(ECwt.OffSide)
+        Call Me.ClearStabilisers(ECwt.OffSide)
+      Case EFileTypes.TippingTwoWheelOnRailOffSide
+        Call Me.ClearTwoWheel(ECwt.OffSide)
+    End Select
+  End Sub
+  Protected Sub ClearTwoWheel(ByVal cwt As ECwt)
+    Call _twoWheelRailData(cwt).Clear()
+  End Sub
+  Protected Sub ClearRoad(ByVal cwt As ECwt)
+    ' Uses the array length, so every road table that was dimensioned is cleared.
+    For axleLockState As Integer = 0 To _oneWheelRoadData(cwt).Length - 1
+      _oneWheelRoadData(cwt)(axleLockState).Clear()
+    Next
+  End Sub
+  Protected Sub ClearStabilisers(ByVal cwt As ECwt)
+    Call _stabilisersData(cwt).Clear()
+  End Sub
+  Protected Sub ClearOneWheelRail(ByVal cwt As ECwt)
+    For axleLockState As Integer = 0 To _oneWheelRailData(cwt).Length - 1
+      _oneWheelRailData(cwt)(axleLockState).Clear()
+    Next
+  End Sub
+
+#End Region
+
+#Region "AddRecord"
+  Public Sub AddRecordToData(ByVal filetype As EFileTypes, ByVal tippingCalibration As TippingTypes.TippingCalibrationRecord) Implements ITippingDataAdd.AddRecordToData
+    'Get the four chart indexes
+    Dim cwt As ECwt = ECwt.NearSide
+    If filetype = EFileTypes.TippingRailOnlyOffSide Or filetype = EFileTypes.TippingTwoWheelOnRailOffSide Then
+      cwt = ECwt.OffSide
+    End If
+
+    'Get the index list
+    Dim indexList = GetIndexesList(tippingCalibration)
+
+    Dim tippingRecord As TippingTableRecord = New TippingTableRecord(tippingCalibration)
+    'Add the new record
+    If filetype = EFileTypes.TippingRailOnlyNearSide Or filetype = EFileTypes.TippingRailOnlyOffSide Then
+      'Rail only so either stabilisers or one wheel on rail
+      If tippingRecord.IsForStabiliser Then
+        _stabilisersData(cwt).AddRecord(indexList, tippingRecord, False)
+      ElseIf Not tippingRecord.IsForRoad Then
+        ' AxleLockState is used directly as an array index. A state outside the dimensioned
+        ' range throws.
+        _oneWheelRailData(cwt)(tippingRecord.AxleLockState).AddRecord(indexList, tippingRecord, False)
+      ElseIf tippingRecord.IsForRoad Then
+        _oneWheelRoadData(cwt)(tippingRecord.AxleLockState).AddRecord(indexList, tippingRecord, False)
+      End If
+    ElseIf filetype = EFileTypes.TippingTwoWheelOnRailNearSide Or filetype = EFileTypes.TippingTwoWheelOnRailOffSide Then
+      'Two wheel so only have records for the road
+      _twoWheelRailData(cwt).AddRecord(indexList, tippingRecord, False)
+    End If
+  End Sub
+  ''' <summary>
+  ''' The key order sets the tree levels: cant, then gradient, then slew. Lookups must pass keys
+  ''' in this same order.
+  ''' </summary>
+  Private Function GetIndexesList(ByVal tippingCalibration As TippingTypes.TippingCalibrationRecord) As List(Of Double)
+    Dim indexList As New List(Of Double)
+    indexList.Add(tippingCalibration.NominalCant)
+    indexList.Add(tippingCalibration.NominalGrad)
+    indexList.Add(tippingCalibration.NominalSlew)
+
+    Return indexList
+  End Function
+
+#End Region
+
+End Class
