@@ -1,7 +1,7 @@
 Option Explicit On
 Imports TeldeVio.Protection.BackStability
 Imports TeldeVio.Protection.MachineModel
-Imports TeldeVio.SharedSystemTypes
+Imports Support.SharedSystemTypes
 
 Partial Public Class LiftPlan
     Implements ILiftPlan
@@ -581,15 +581,15 @@ Partial Public Class LiftPlan
         _dataFoundAtLowestCapacity.Stub = _machineModel.GetBoomAngle(EBooms.Stub)
         _dataFoundAtLowestCapacity.Fore = _machineModel.GetBoomAngle(EBooms.Fore)
         If (_machineModel.HookPoint() = EnumHookOn.JIBLP) Then
-            _dataFoundAtLowestCapacity.Dipp = _machineModel.GetBoomAngle(EBooms.Dip)
-            _dataFoundAtLowestCapacity.Jib = _machineModel.GetBoomAngle(EBooms.Jib)
+            _dataFoundAtLowestCapacity.Dipp = _machineModel.GetBoomAngle(EBooms.Dipper)
+            _dataFoundAtLowestCapacity.Jib = _machineModel.GetBoomAngle(EBooms.AltDipJib)
         Else
             ' With an alternative dipper and no jib hook, the dipper angle is read from the Jib
             ' boom and Jib is reported as 0.
             If _machineModel.AltDipperFitted() Then
-                _dataFoundAtLowestCapacity.Dipp = _machineModel.GetBoomAngle(EBooms.Jib)
+                _dataFoundAtLowestCapacity.Dipp = _machineModel.GetBoomAngle(EBooms.AltDipJib)
             Else
-                _dataFoundAtLowestCapacity.Dipp = _machineModel.GetBoomAngle(EBooms.Dip)
+                _dataFoundAtLowestCapacity.Dipp = _machineModel.GetBoomAngle(EBooms.Dipper)
             End If
             _dataFoundAtLowestCapacity.Jib = 0
         End If
@@ -624,8 +624,8 @@ Partial Public Class LiftPlan
     Private Function GetBackStabAngles() As LiftPlanTypes.SlewArcStruct
         ' The counterweight state and axle lock select the same back-stability entry on both
         ' lines.
-        Dim slewOffsetMinus As Integer = _backStabilityDataAccess.BackStabilities(If(_liftConditions.IsCwtOut, ECwtState.Out, ECwtState.In), _liftConditions.AxleLockState).SlewMinus()
-        Dim backStabAngles = _backStabilityDataAccess.BackStabilities(If(_liftConditions.IsCwtOut, ECwtState.Out, ECwtState.In), _liftConditions.AxleLockState)
+        Dim slewOffsetMinus As Integer = _backStabilityDataAccess.BackStabilities(If(_liftConditions.IsCwtOut, ECwtState.Extended, ECwtState.Retracted), _liftConditions.AxleLockState).SlewMinus()
+        Dim backStabAngles = _backStabilityDataAccess.BackStabilities(If(_liftConditions.IsCwtOut, ECwtState.Extended, ECwtState.Retracted), _liftConditions.AxleLockState)
         Dim backStabArc As New LiftPlanTypes.SlewArcStruct(slewOffsetMinus, backStabAngles.SlewPlus())
         Return backStabArc
     End Function

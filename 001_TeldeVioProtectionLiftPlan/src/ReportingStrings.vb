@@ -88,7 +88,7 @@ Public Class ReportingStrings
         End If
         ' Counterweight position and extension are only reported with the vary-radius
         ' counterweight option.
-        If (_dataAccess.CounterWeightOptions = SharedSystemTypes.ECounterWeightOptions.VaryRadiusOfCounterWeight) Then
+        If (_dataAccess.CounterWeightOptions = SharedSystemTypes.ECounterWeightOptions.Switched) Then
             result = result & GetCwtPosition() & _termstr
             result = result & GetExtenstionLength() & _termstr
         End If

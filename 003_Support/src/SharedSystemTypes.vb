@@ -45,6 +45,7 @@ Public Module SharedSystemTypes
     Dipper
     AltDipJib
     Offset
+    QHitchHeight
   End Enum
 
   ''' <summary>
@@ -101,27 +102,27 @@ Public Module SharedSystemTypes
   End Enum
 
   Public Enum EFileTypes
-    Data
-    Settings
+    EMachineDataPlanner
+    ERCISettings
     User
     Calibrations
-    Tipping
-    Tipping2
-    TippAlt
-    TippAlt2
+    ETippingCalibrationRadial
+    ETippingCalibrationLuffLuff
+    ETippingCalibrationCWInRadial
+    ETippingCalibrationCWInLuffLuff
     OutputMap
     InputMap
-    Backstab
+    ERciBackStabilities
   End Enum
 
   ''' <summary>
   ''' These aliases map the one-wheel and two-wheel tipping tables, with and without counterweight,
   ''' to four distinct file types.
   ''' </summary>
-  Public Const OneWheelFileType As EFileTypes = EFileTypes.Tipping
-  Public Const TwoWheelFileType As EFileTypes = EFileTypes.Tipping2
-  Public Const OneWheelFileTypeCwt As EFileTypes = EFileTypes.TippAlt
-  Public Const TwoWheelFileTypeCwt As EFileTypes = EFileTypes.TippAlt2
+  Public Const OneWheelFileType As EFileTypes = EFileTypes.ETippingCalibrationRadial
+  Public Const TwoWheelFileType As EFileTypes = EFileTypes.ETippingCalibrationLuffLuff
+  Public Const OneWheelFileTypeCwt As EFileTypes = EFileTypes.ETippingCalibrationCWInRadial
+  Public Const TwoWheelFileTypeCwt As EFileTypes = EFileTypes.ETippingCalibrationCWInLuffLuff
 
   Public Enum EWallState
     Uninitialised
@@ -308,6 +309,16 @@ Public Module SharedSystemTypes
     NotInDig
   End Enum
 
+  Public Enum ELangOptions
+    English
+    German
+    French
+    Dutch
+    Italian
+    New4
+    New5
+  End Enum
+
   Public Enum EPreStopOptions
     None
     SlewLimitOnly
@@ -359,8 +370,8 @@ Public Module SharedSystemTypes
   ''' Multiply degrees by Degtorad to get radians, for example 90 * Degtorad ≈ 1.5708. Multiply
   ''' radians by Radtodeg to get degrees.
   ''' </summary>
-  Public Const Degtorad As Double = Math.PI / 180
-  Public Const Radtodeg As Double = 180 / Math.PI
+  Public Const Degtorad As Double = System.Math.PI / 180
+  Public Const Radtodeg As Double = 180 / System.Math.PI
 
 End Module
 
@@ -390,8 +401,8 @@ Public Structure VerticalPoint
   ''' For example, (1, 0) rotated by 90 gives (≈0, 1); X is about 6E-17 rather than exactly 0.
   ''' </summary>
   Public Function RotateVertically(angleInDegrees As Double) As VerticalPoint
-    Dim c As Double = Math.Cos(angleInDegrees * SharedSystemTypes.Degtorad)
-    Dim s As Double = Math.Sin(angleInDegrees * SharedSystemTypes.Degtorad)
+    Dim c As Double = System.Math.Cos(angleInDegrees * SharedSystemTypes.Degtorad)
+    Dim s As Double = System.Math.Sin(angleInDegrees * SharedSystemTypes.Degtorad)
     Return New VerticalPoint(Me.X * c - Me.Y * s, Me.X * s + Me.Y * c)
   End Function
 
@@ -406,7 +417,7 @@ Public Structure VerticalPoint
   Public Shared Function GetUnitVect(startVerticalPoint As VerticalPoint, endVerticalPoint As VerticalPoint) As VerticalPoint
     Dim xDel As Double = endVerticalPoint.X - startVerticalPoint.X
     Dim yDel As Double = endVerticalPoint.Y - startVerticalPoint.Y
-    Dim lngth As Double = Math.Sqrt((Math.Pow(xDel, 2) + Math.Pow(yDel, 2)))
+    Dim lngth As Double = System.Math.Sqrt((System.Math.Pow(xDel, 2) + System.Math.Pow(yDel, 2)))
     Return New VerticalPoint(xDel / lngth, yDel / lngth)
   End Function
 

@@ -1,4 +1,5 @@
 Imports Support
+Namespace Global.TeldeVio.DataFiles.Tipping
 
 
 Public Interface ITippingDataAccess
@@ -18,3 +19,4 @@ Public Interface ITippingDataAccess
 
 
 End Interface
+End Namespace

@@ -1,5 +1,6 @@
 Imports Support
 Imports Support.DataFiles
+Namespace Global.TeldeVio.DataFiles.Tipping
 
 Public Interface ITippingDataAdd
 
@@ -8,6 +9,7 @@ Public Interface ITippingDataAdd
     ''' </summary>
     Sub ClearData(ByVal filetype As Global.Support.SharedSystemTypes.EFileTypes)
     Sub AddRecordToData(ByVal filetype As Global.Support.SharedSystemTypes.EFileTypes,
-                        ByVal tippingCalibration As Global.Support.DataFiles.TipTableRecord.TippingCalibrationRecord)
+                        ByVal tippingCalibration As TippingTypes.TippingCalibrationRecord)
 
 End Interface
+End Namespace

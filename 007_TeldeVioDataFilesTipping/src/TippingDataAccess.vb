@@ -1,4 +1,4 @@
-Imports TeldeVio.SharedSystemTypes
+Imports Support.SharedSystemTypes
 Imports TeldeVio.Utilities
 
 Public Class TippingDataAccess
@@ -29,15 +29,15 @@ Public Class TippingDataAccess
   End Sub
 
   Private Sub DimensionTipCalibrations()
-    For cwt As ECwt = ECwt.NearSide To ECwt.OffSide
-      ReDim _oneWheelRailData(cwt)(EnumAxleLockState.flange - EnumAxleLockState.normal)
-      ReDim _oneWheelRoadData(cwt)(EnumAxleLockState.flange - EnumAxleLockState.drive)
+    For cwt As ECwt = ECwt.NoCwt To ECwt.WithCwt
+      ReDim _oneWheelRailData(cwt)(EnumAxleLockState.FrontUnlockedRearLocked - EnumAxleLockState.AllUnlocked)
+      ReDim _oneWheelRoadData(cwt)(EnumAxleLockState.FrontUnlockedRearLocked - EnumAxleLockState.FrontLockedRearUnlocked)
     Next
   End Sub
 
   Private Sub CreateInstancesOfDataAndAccess()
-    For cwt As ECwt = ECwt.NearSide To ECwt.OffSide
-      For axleLockState As EnumAxleLockState = EnumAxleLockState.normal To EnumAxleLockState.flange
+    For cwt As ECwt = ECwt.NoCwt To ECwt.WithCwt
+      For axleLockState As EnumAxleLockState = EnumAxleLockState.AllUnlocked To EnumAxleLockState.FrontUnlockedRearLocked
         ' The 3 matches the three keys from GetIndexesList (cant, gradient, slew).
         _oneWheelRailData(cwt)(axleLockState) = New TippingRecords(Of TippingTableRecord)(3)
       Next
@@ -45,7 +45,7 @@ Public Class TippingDataAccess
       _twoWheelRailData(cwt) = New TippingRecords(Of TippingTableRecord)(3)
 
       'Only one variable axle for road (drive or flange or short)
-      For axleLockState As EnumAxleLockState = EnumAxleLockState.normal To EnumAxleLockState.short
+      For axleLockState As EnumAxleLockState = EnumAxleLockState.AllUnlocked To EnumAxleLockState.AllLocked
         _oneWheelRoadData(cwt)(axleLockState) = New TippingRecords(Of TippingTableRecord)(3)
       Next
 
@@ -57,22 +57,22 @@ Public Class TippingDataAccess
 
 #Region "Public Properties"
 
-  ReadOnly Property GetOneWheelRailDataAccess(ByVal cwt As ECwt, ByVal axleLock As EnumAxleLockState) As IGenericInterpolatorDataAccess Implements ITippingDataAccess.TippingOneWheelRailAccess
+  ReadOnly Property GetOneWheelRailDataAccess(ByVal cwt As ECwt, ByVal axleLock As EnumAxleLockState) As IGenericInterpolatorDataAccess Implements ITippingDataAccess.GetOneWheelRailDataAccess
     Get
       Return _oneWheelRailData(cwt)(axleLock).TippingInterpolatorDataAccess
     End Get
   End Property
-  ReadOnly Property GetTwoWheelRailDataAccess(ByVal cwt As ECwt) As IGenericInterpolatorDataAccess Implements ITippingDataAccess.TippingTwoWheelRailAccess
+  ReadOnly Property GetTwoWheelRailDataAccess(ByVal cwt As ECwt) As IGenericInterpolatorDataAccess Implements ITippingDataAccess.GetTwoWheelRailDataAccess
     Get
       Return _twoWheelRailData(cwt).TippingInterpolatorDataAccess
     End Get
   End Property
-  ReadOnly Property GetOneWheelRoadDataAccess(ByVal cwt As ECwt, ByVal axleLock As EnumAxleLockState) As IGenericInterpolatorDataAccess Implements ITippingDataAccess.TippingOneWheelRoadAccess
+  ReadOnly Property GetOneWheelRoadDataAccess(ByVal cwt As ECwt, ByVal axleLock As EnumAxleLockState) As IGenericInterpolatorDataAccess Implements ITippingDataAccess.GetOneWheelRoadDataAccess
     Get
       Return _oneWheelRoadData(cwt)(axleLock).TippingInterpolatorDataAccess
     End Get
   End Property
-  ReadOnly Property GetStabilisersDataAccess(ByVal cwt As ECwt) As IGenericInterpolatorDataAccess Implements ITippingDataAccess.TippingStabilisersAccess
+  ReadOnly Property GetStabilisersDataAccess(ByVal cwt As ECwt) As IGenericInterpolatorDataAccess Implements ITippingDataAccess.GetStabilisersDataAccess
     Get
       Return _stabilisersData(cwt).TippingInterpolatorDataAccess
     End Get
@@ -86,18 +86,18 @@ Public Class TippingDataAccess
   Public Sub ClearData(ByVal filetype As EFileTypes) Implements ITippingDataAdd.ClearData
     'Clear data when the new file is the first of the series
     Select Case filetype
-      Case EFileTypes.TippingRailOnlyNearSide
-        Call Me.ClearOneWheelRail(ECwt.NearSide)
-        Call Me.ClearRoad(ECwt.NearSide)
-        Call Me.ClearStabilisers(ECwt.NearSide)
-      Case EFileTypes.TippingTwoWheelOnRailNearSide
-        Call Me.ClearTwoWheel(ECwt.NearSide)
-      Case EFileTypes.TippingRailOnlyOffSide
-        Call Me.ClearOneWheelRail(ECwt.OffSide)
-        Call Me.ClearRoad(ECwt.OffSide)
-        Call Me.ClearStabilisers(ECwt.OffSide)
-      Case EFileTypes.TippingTwoWheelOnRailOffSide
-        Call Me.ClearTwoWheel(ECwt.OffSide)
+      Case EFileTypes.ETippingCalibrationRadial
+        Call Me.ClearOneWheelRail(ECwt.NoCwt)
+        Call Me.ClearRoad(ECwt.NoCwt)
+        Call Me.ClearStabilisers(ECwt.NoCwt)
+      Case EFileTypes.ETippingCalibrationLuffLuff
+        Call Me.ClearTwoWheel(ECwt.NoCwt)
+      Case EFileTypes.ETippingCalibrationCWInRadial
+        Call Me.ClearOneWheelRail(ECwt.WithCwt)
+        Call Me.ClearRoad(ECwt.WithCwt)
+        Call Me.ClearStabilisers(ECwt.WithCwt)
+      Case EFileTypes.ETippingCalibrationCWInLuffLuff
+        Call Me.ClearTwoWheel(ECwt.WithCwt)
     End Select
   End Sub
   Protected Sub ClearTwoWheel(ByVal cwt As ECwt)
@@ -123,9 +123,9 @@ Public Class TippingDataAccess
 #Region "AddRecord"
   Public Sub AddRecordToData(ByVal filetype As EFileTypes, ByVal tippingCalibration As TippingTypes.TippingCalibrationRecord) Implements ITippingDataAdd.AddRecordToData
     'Get the four chart indexes
-    Dim cwt As ECwt = ECwt.NearSide
-    If filetype = EFileTypes.TippingRailOnlyOffSide Or filetype = EFileTypes.TippingTwoWheelOnRailOffSide Then
-      cwt = ECwt.OffSide
+    Dim cwt As ECwt = ECwt.NoCwt
+    If filetype = EFileTypes.ETippingCalibrationCWInRadial Or filetype = EFileTypes.ETippingCalibrationCWInLuffLuff Then
+      cwt = ECwt.WithCwt
     End If
 
     'Get the index list
@@ -133,7 +133,7 @@ Public Class TippingDataAccess
 
     Dim tippingRecord As TippingTableRecord = New TippingTableRecord(tippingCalibration)
     'Add the new record
-    If filetype = EFileTypes.TippingRailOnlyNearSide Or filetype = EFileTypes.TippingRailOnlyOffSide Then
+    If filetype = EFileTypes.ETippingCalibrationRadial Or filetype = EFileTypes.ETippingCalibrationCWInRadial Then
       'Rail only so either stabilisers or one wheel on rail
       If tippingRecord.IsForStabiliser Then
         _stabilisersData(cwt).AddRecord(indexList, tippingRecord, False)
@@ -144,7 +144,7 @@ Public Class TippingDataAccess
       ElseIf tippingRecord.IsForRoad Then
         _oneWheelRoadData(cwt)(tippingRecord.AxleLockState).AddRecord(indexList, tippingRecord, False)
       End If
-    ElseIf filetype = EFileTypes.TippingTwoWheelOnRailNearSide Or filetype = EFileTypes.TippingTwoWheelOnRailOffSide Then
+    ElseIf filetype = EFileTypes.ETippingCalibrationLuffLuff Or filetype = EFileTypes.ETippingCalibrationCWInLuffLuff Then
       'Two wheel so only have records for the road
       _twoWheelRailData(cwt).AddRecord(indexList, tippingRecord, False)
     End If

@@ -1,5 +1,5 @@
 Imports TeldeVio.Utilities
-Imports TeldeVio.SharedSystemTypes
+Imports Support.SharedSystemTypes
 
 Public Class TippingInterpolatorDataAccess
   Implements IGenericInterpolatorDataAccess

@@ -96,21 +96,21 @@ Partial Public Class CtlMainFormInput
         If _dataAccess.TwinUnlockRailAxlesEnabled And Not btnRoadUse.Checked Then
             ' With twin rear locks on rail, the two boxes give four separate states.
             If Not chkAxleLockFront.Checked AndAlso Not chkAxleLockRear.Checked Then 'no locks
-                liftConditions.AxleLockState = (TeldeVio.SharedSystemTypes.EnumAxleLockState.No_Axles_Locked)
+                liftConditions.AxleLockState = (Support.SharedSystemTypes.EnumAxleLockState.AllUnlocked)
             ElseIf chkAxleLockFront.Checked AndAlso chkAxleLockRear.Checked Then 'both locks
-                liftConditions.AxleLockState = (TeldeVio.SharedSystemTypes.EnumAxleLockState.Both_Axles_Locked)
+                liftConditions.AxleLockState = (Support.SharedSystemTypes.EnumAxleLockState.AllLocked)
             ElseIf chkAxleLockFront.Checked AndAlso Not chkAxleLockRear.Checked Then   'just front lock
-                liftConditions.AxleLockState = (TeldeVio.SharedSystemTypes.EnumAxleLockState.Front_Axle_Locked)
+                liftConditions.AxleLockState = (Support.SharedSystemTypes.EnumAxleLockState.FrontLockedRearUnlocked)
             ElseIf Not chkAxleLockFront.Checked AndAlso chkAxleLockRear.Checked Then 'just rear lock 
-                liftConditions.AxleLockState = (TeldeVio.SharedSystemTypes.EnumAxleLockState.Rear_Axle_Locked)
+                liftConditions.AxleLockState = (Support.SharedSystemTypes.EnumAxleLockState.FrontUnlockedRearLocked)
             End If
         Else
             ' On road, or without twin rear locks, only the front box decides: checked means both
             ' axles locked, and the rear box is ignored.
             If chkAxleLockFront.Checked Then
-                liftConditions.AxleLockState = (TeldeVio.SharedSystemTypes.EnumAxleLockState.Both_Axles_Locked)
+                liftConditions.AxleLockState = (Support.SharedSystemTypes.EnumAxleLockState.AllLocked)
             Else
-                liftConditions.AxleLockState = (TeldeVio.SharedSystemTypes.EnumAxleLockState.No_Axles_Locked)
+                liftConditions.AxleLockState = (Support.SharedSystemTypes.EnumAxleLockState.AllUnlocked)
             End If
         End If
         liftConditions.IsLul = btnLULUse.Checked
@@ -140,10 +140,10 @@ Partial Public Class CtlMainFormInput
         End If
         SetRoadRailOptions()
 
-        If _dataAccess.SpecialSensorOpt = TeldeVio.SharedSystemTypes.ESpecialSensorOpt.AltDip Then
+        If _dataAccess.SpecialSensorOpt = Support.SharedSystemTypes.ESpecialSensorOpt.AltDipper Then
             radAltDip.Visible = True
             chkJib.Visible = False
-        ElseIf _dataAccess.SpecialSensorOpt = TeldeVio.SharedSystemTypes.ESpecialSensorOpt.Jib Then
+        ElseIf _dataAccess.SpecialSensorOpt = Support.SharedSystemTypes.ESpecialSensorOpt.Jib Then
             chkJib.Visible = True
             radAltDip.Visible = False
         Else
@@ -151,18 +151,18 @@ Partial Public Class CtlMainFormInput
             radAltDip.Visible = False
         End If
 
-        If _dataAccess.CounterWeightOptions <> TeldeVio.SharedSystemTypes.ECounterWeightOptions.No_Data And _dataAccess.StabiliserOption = TeldeVio.SharedSystemTypes.EStabiliserOption.Tracks Then
+        If _dataAccess.CounterWeightOptions <> Support.SharedSystemTypes.ECounterWeightOptions.None And _dataAccess.StabiliserOption = Support.SharedSystemTypes.EStabiliserOption.ExtendingTracks Then
             chkCwtOut.Visible = True
-        ElseIf _dataAccess.CounterWeightOptions <> TeldeVio.SharedSystemTypes.ECounterWeightOptions.No_Data And _dataAccess.StabiliserOption = TeldeVio.SharedSystemTypes.EStabiliserOption.No_Additional_Options Then
+        ElseIf _dataAccess.CounterWeightOptions <> Support.SharedSystemTypes.ECounterWeightOptions.None And _dataAccess.StabiliserOption = Support.SharedSystemTypes.EStabiliserOption.None Then
             chkCwtOut.Visible = True
         Else
             chkCwtOut.Visible = False
         End If
 
-        If _dataAccess.StabiliserOption = TeldeVio.SharedSystemTypes.EStabiliserOption.Stabs Or _dataAccess.StabiliserOption = TeldeVio.SharedSystemTypes.EStabiliserOption.Fixed_Stabs Then
+        If _dataAccess.StabiliserOption = Support.SharedSystemTypes.EStabiliserOption.Plc Or _dataAccess.StabiliserOption = Support.SharedSystemTypes.EStabiliserOption.Uc Then
             chkStabiliser.Visible = True
             chkStabiliser.Text = "Stabs Retracted"
-        ElseIf _dataAccess.StabiliserOption = TeldeVio.SharedSystemTypes.EStabiliserOption.Tracks Then
+        ElseIf _dataAccess.StabiliserOption = Support.SharedSystemTypes.EStabiliserOption.ExtendingTracks Then
             chkStabiliser.Visible = True
             chkStabiliser.Enabled = False
             chkStabiliser.Text = "Tracks Retracted"
@@ -173,7 +173,7 @@ Partial Public Class CtlMainFormInput
 
         ' Here the panel is enabled only for the two telescopic options. SetJibControls enables it
         ' for jib whatever the option.
-        pnlExt.Enabled = (_dataAccess.ExtensionOpt = TeldeVio.SharedSystemTypes.EExtensionOpt.TeleOutFixedIn) Or (_dataAccess.ExtensionOpt = TeldeVio.SharedSystemTypes.EExtensionOpt.TeleInFixedOut)
+        pnlExt.Enabled = (_dataAccess.ExtensionOpt = Support.SharedSystemTypes.EExtensionOpt.Jib) Or (_dataAccess.ExtensionOpt = Support.SharedSystemTypes.EExtensionOpt.Dipper)
 
         If _dataAccess.LowRailInputOption Then
             chkLoRail.Visible = False
@@ -294,10 +294,10 @@ Partial Public Class CtlMainFormInput
     Private Sub SetDipperJibExtensionControls()
         pnlExt.Visible = False
         pnlTeleDippOut.Visible = False
-        If _dataAccess.ExtensionOpt = TeldeVio.SharedSystemTypes.EExtensionOpt.TeleInFixedOut AndAlso Not radAltDip.Checked Then
+        If _dataAccess.ExtensionOpt = Support.SharedSystemTypes.EExtensionOpt.Dipper AndAlso Not radAltDip.Checked Then
             pnlExt.Visible = True
             pnlTeleDippOut.Visible = True
-        ElseIf _dataAccess.ExtensionOpt = TeldeVio.SharedSystemTypes.EExtensionOpt.TeleOutFixedIn AndAlso chkJib.Checked Then
+        ElseIf _dataAccess.ExtensionOpt = Support.SharedSystemTypes.EExtensionOpt.Jib AndAlso chkJib.Checked Then
             pnlExt.Visible = True
             pnlTeleDippOut.Visible = True
         End If
@@ -465,15 +465,15 @@ Partial Public Class CtlMainFormInput
         ' Only Stabs, Fixed_Stabs and Tracks change the text; other options keep it. The box is
         ' also hooked to SomethingChanged, so InputChanged fires as well as StabiliserEvent.
         If chkStabiliser.Checked Then
-            If _dataAccess.StabiliserOption = TeldeVio.SharedSystemTypes.EStabiliserOption.Stabs Or _dataAccess.StabiliserOption = TeldeVio.SharedSystemTypes.EStabiliserOption.Fixed_Stabs Then
+            If _dataAccess.StabiliserOption = Support.SharedSystemTypes.EStabiliserOption.Plc Or _dataAccess.StabiliserOption = Support.SharedSystemTypes.EStabiliserOption.Uc Then
                 chkStabiliser.Text = "Stabs Deployed"
-            ElseIf _dataAccess.StabiliserOption = TeldeVio.SharedSystemTypes.EStabiliserOption.Tracks Then
+            ElseIf _dataAccess.StabiliserOption = Support.SharedSystemTypes.EStabiliserOption.ExtendingTracks Then
                 chkStabiliser.Text = "Tracks Extended"
             End If
         Else
-            If _dataAccess.StabiliserOption = TeldeVio.SharedSystemTypes.EStabiliserOption.Stabs Or _dataAccess.StabiliserOption = TeldeVio.SharedSystemTypes.EStabiliserOption.Fixed_Stabs Then
+            If _dataAccess.StabiliserOption = Support.SharedSystemTypes.EStabiliserOption.Plc Or _dataAccess.StabiliserOption = Support.SharedSystemTypes.EStabiliserOption.Uc Then
                 chkStabiliser.Text = "Stabs Retracted"
-            ElseIf _dataAccess.StabiliserOption = TeldeVio.SharedSystemTypes.EStabiliserOption.Tracks Then
+            ElseIf _dataAccess.StabiliserOption = Support.SharedSystemTypes.EStabiliserOption.ExtendingTracks Then
                 chkStabiliser.Text = "Tracks Retracted"
             End If
         End If
@@ -511,7 +511,7 @@ Partial Public Class CtlMainFormInput
     Private Sub SetRoadRailOptions()
         If btnRoadUse.Checked = True Then
             MakeCantGradInvisible()
-            If _dataAccess.StabiliserOption = TeldeVio.SharedSystemTypes.EStabiliserOption.Tracks Then
+            If _dataAccess.StabiliserOption = Support.SharedSystemTypes.EStabiliserOption.ExtendingTracks Then
                 chkStabiliser.Enabled = True
                 chkStabiliser.Checked = False
             End If
@@ -532,7 +532,7 @@ Partial Public Class CtlMainFormInput
             End If
         ElseIf btnRailUse.Checked = True Then
             MakeCantGradVisible()
-            If _dataAccess.StabiliserOption = TeldeVio.SharedSystemTypes.EStabiliserOption.Tracks Then
+            If _dataAccess.StabiliserOption = Support.SharedSystemTypes.EStabiliserOption.ExtendingTracks Then
                 chkStabiliser.Enabled = False
                 chkStabiliser.Checked = False
             Else : chkStabiliser.Enabled = True
@@ -543,7 +543,7 @@ Partial Public Class CtlMainFormInput
         ElseIf btnLULUse.Checked = True Then
             ' LUL does not touch the cant and gradient panels, so they stay as the previous mode
             ' left them.
-            If _dataAccess.StabiliserOption = TeldeVio.SharedSystemTypes.EStabiliserOption.Tracks Then
+            If _dataAccess.StabiliserOption = Support.SharedSystemTypes.EStabiliserOption.ExtendingTracks Then
                 chkStabiliser.Enabled = False
                 chkStabiliser.Checked = False
             Else : chkStabiliser.Enabled = True

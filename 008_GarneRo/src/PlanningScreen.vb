@@ -1,7 +1,7 @@
 Imports TeldeVio.Protection.CounterWeight
 Imports TeldeVio.Protection.LiftPlan.LiftPlanTypes
 Imports TeldeVio.Protection.MaxCapacity
-Imports TeldeVio.SharedSystemTypes
+Imports Support.SharedSystemTypes
 Imports TeldeVio.Utilities
 
 ''' <summary>
@@ -94,14 +94,14 @@ Partial Public Class PlanningScreen
     Private Sub InitialiseCwtAndTracksImages()
         ' Cwt
         If _liftPlanWorker.PlannerDataAccess.CounterWeightOptions <> ECounterWeightOptions.None _
-          AndAlso _liftPlanWorker.PlannerDataAccess.StabiliserOption = EStabiliserOption.Prop2TracksYes Then
+          AndAlso _liftPlanWorker.PlannerDataAccess.StabiliserOption = EStabiliserOption.ExtendingTracks Then
             ' Both counterweight-capable stabiliser options start with the counterweight drawn in.
             ' The out image is hidden in every branch, so the screen always opens with the
             ' counterweight in or not shown at all.
             piccwin.Visible = True
             piccwout.Visible = False
         ElseIf _liftPlanWorker.PlannerDataAccess.CounterWeightOptions <> ECounterWeightOptions.None _
-          AndAlso _liftPlanWorker.PlannerDataAccess.StabiliserOption = EStabiliserOption.NoPropTrackNo Then
+          AndAlso _liftPlanWorker.PlannerDataAccess.StabiliserOption = EStabiliserOption.None Then
             piccwin.Visible = True
             piccwout.Visible = False
         Else
@@ -111,12 +111,12 @@ Partial Public Class PlanningScreen
             piccwout.Visible = False
         End If
         ' Tracks
-        If _liftPlanWorker.PlannerDataAccess.StabiliserOption = EStabiliserOption.Prop2TracksNo Or _
-         _liftPlanWorker.PlannerDataAccess.StabiliserOption = EStabiliserOption.Prop4TracksNo Then
+        If _liftPlanWorker.PlannerDataAccess.StabiliserOption = EStabiliserOption.Plc Or _
+         _liftPlanWorker.PlannerDataAccess.StabiliserOption = EStabiliserOption.Uc Then
             ' Only Prop2TracksYes starts with the tracks drawn in. pictracksout is not set here
             ' and is left as the designer set it.
             pictracksin.Visible = False
-        ElseIf _liftPlanWorker.PlannerDataAccess.StabiliserOption = EStabiliserOption.Prop2TracksYes Then
+        ElseIf _liftPlanWorker.PlannerDataAccess.StabiliserOption = EStabiliserOption.ExtendingTracks Then
             pictracksin.Visible = True
         Else
             pictracksin.Visible = False
@@ -297,14 +297,14 @@ Partial Public Class PlanningScreen
         'show correct image according to the track layout (in or out)  according to the stabiliser option (2 track requires special case)
         If stabiliserDuty = True Then
             ' duty asked has been activated 
-            If _liftPlanWorker.PlannerDataAccess.StabiliserOption = EStabiliserOption.Prop2TracksNo Or _
-             _liftPlanWorker.PlannerDataAccess.StabiliserOption = EStabiliserOption.Prop4TracksNo Then
+            If _liftPlanWorker.PlannerDataAccess.StabiliserOption = EStabiliserOption.Plc Or _
+             _liftPlanWorker.PlannerDataAccess.StabiliserOption = EStabiliserOption.Uc Then
                 ' For the prop options without tracks, the stabiliser duty is shown by the yellow
                 ' stabiliser image, and both track images stay hidden.
                 picStabiliserYellow.Visible = True
                 pictracksin.Visible = False
                 pictracksout.Visible = False
-            ElseIf _liftPlanWorker.PlannerDataAccess.StabiliserOption = EStabiliserOption.Prop2TracksYes Then
+            ElseIf _liftPlanWorker.PlannerDataAccess.StabiliserOption = EStabiliserOption.ExtendingTracks Then
                 ' With Prop2TracksYes, the duty swaps the tracks from drawn in to drawn out. Any
                 ' other stabiliser option leaves the images unchanged.
                 pictracksin.Visible = False
@@ -312,14 +312,14 @@ Partial Public Class PlanningScreen
             End If
         Else
             ' duty asked has been deactivated, come back to former state 
-            If _liftPlanWorker.PlannerDataAccess.StabiliserOption = EStabiliserOption.Prop2TracksNo Or _
-             _liftPlanWorker.PlannerDataAccess.StabiliserOption = EStabiliserOption.Prop4TracksNo Then
+            If _liftPlanWorker.PlannerDataAccess.StabiliserOption = EStabiliserOption.Plc Or _
+             _liftPlanWorker.PlannerDataAccess.StabiliserOption = EStabiliserOption.Uc Then
                 ' Deactivating puts back the same images that InitialiseCwtAndTracksImages set for
                 ' this stabiliser option.
                 picStabiliserYellow.Visible = False
                 pictracksin.Visible = False
                 pictracksout.Visible = False
-            ElseIf _liftPlanWorker.PlannerDataAccess.StabiliserOption = EStabiliserOption.Prop2TracksYes Then
+            ElseIf _liftPlanWorker.PlannerDataAccess.StabiliserOption = EStabiliserOption.ExtendingTracks Then
                 pictracksin.Visible = True
                 pictracksout.Visible = False
             End If

@@ -188,7 +188,7 @@ Namespace Sensors
 
       Overloads ReadOnly Property FilteredCalibratedAngle As Double
 
-      Default Overloads ReadOnly Property FilteredCalibratedAngle(side As ESensorType) As Double
+      Overloads ReadOnly Property FilteredCalibratedAngle(side As ESensorType) As Double
 
       Overloads ReadOnly Property FilteredAngleVelocity(side As ESensorType) As Double
 
@@ -212,7 +212,7 @@ Namespace Sensors
     ''' </summary>
     Public Interface ISlewAnglesInject
 
-      Default Overloads WriteOnly Property FilteredCalibratedAngle(side As ESensorType) As Double
+      Overloads WriteOnly Property FilteredCalibratedAngle(side As ESensorType) As Double
 
       WriteOnly Overloads Property FilteredCalibratedAngle As Double
 

@@ -1,6 +1,6 @@
 Imports TeldeVio.Protection
 Imports TeldeVio.Protection.BackStability
-Imports TeldeVio.SharedSystemTypes
+Imports Support.SharedSystemTypes
 
 Namespace TeldeVio.DataFiles
 

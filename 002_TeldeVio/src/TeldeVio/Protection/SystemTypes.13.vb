@@ -1,4 +1,4 @@
-Imports TeldeVio.SharedSystemTypes
+Imports Support.SharedSystemTypes
 Imports TeldeVio.Utilities
 
 Namespace TeldeVio.Protection
@@ -45,7 +45,7 @@ Namespace TeldeVio.Protection
         Sub New()
             Dim cwtState As New ECwtState
             CwtStateArray = TeldeVio.Utilities.EnumOperations.EnumToArray(cwtState)
-            Dim fileType As New TeldeVio.SharedSystemTypes.EFileTypes
+            Dim fileType As New Support.SharedSystemTypes.EFileTypes
             FilesTypesArray = TeldeVio.Utilities.EnumOperations.EnumToArray(fileType)
             Dim sectorValue As New Sector()
             SectorArray = TeldeVio.Utilities.EnumOperations.EnumToArray(sectorValue)
@@ -53,9 +53,9 @@ Namespace TeldeVio.Protection
             CornerArray = TeldeVio.Utilities.EnumOperations.EnumToArray(corner)
             Dim wall As New EVirtualWalls
             VirtualWallsArray = TeldeVio.Utilities.EnumOperations.EnumToArray(wall)
-            Dim hookOn As New TeldeVio.SharedSystemTypes.EnumHookOn
+            Dim hookOn As New Support.SharedSystemTypes.EnumHookOn
             EnumHookOnArray = TeldeVio.Utilities.EnumOperations.EnumToArray(hookOn)
-            Dim boom As New TeldeVio.SharedSystemTypes.EBooms
+            Dim boom As New Support.SharedSystemTypes.EBooms
             BoomsArray = TeldeVio.Utilities.EnumOperations.EnumToArray(boom)
             Dim canttype As New ECantGradType
             CantGradTypeArray = TeldeVio.Utilities.EnumOperations.EnumToArray(canttype)
@@ -66,7 +66,7 @@ Namespace TeldeVio.Protection
             SensorTypeArray = TeldeVio.Utilities.EnumOperations.EnumToArray(sensorType)
             Dim moduleValue As New EModule
             ModuleArray = TeldeVio.Utilities.EnumOperations.EnumToArray(moduleValue)
-            Dim axleLockState As New TeldeVio.SharedSystemTypes.EnumAxleLockState
+            Dim axleLockState As New Support.SharedSystemTypes.EnumAxleLockState
             EnumAxleLockStateArray = TeldeVio.Utilities.EnumOperations.EnumToArray(axleLockState)
             Dim armEnvelope As New EArmEnvelope
             ArmEnvelopeArray = TeldeVio.Utilities.EnumOperations.EnumToArray(armEnvelope)

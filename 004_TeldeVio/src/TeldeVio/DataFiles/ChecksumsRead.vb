@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Imports System.IO
-Imports TeldeVio.SharedSystemTypes
+Imports Support.SharedSystemTypes
 Imports System
 Imports System.Object
 
@@ -55,7 +55,7 @@ Namespace TeldeVio.DataFiles
             Getstr(sr)
             Getstr(sr)
             ' One hex value per file type, read in enum order.
-            For iFile = EFileTypes.PerPlayerFile To EFileTypes.Max
+            For iFile = EFileTypes.EMachineDataPlanner To EFileTypes.ERciBackStabilities
                 Checksums(iFile) = Gethex(sr)
             Next
             sr.Close()

@@ -1,4 +1,4 @@
-Imports TeldeVio.SharedSystemTypes
+Imports Support.SharedSystemTypes
 
 Namespace TeldeVio.DataFiles
 ''' <summary>
@@ -158,7 +158,7 @@ Public Class MachineDataType
     '******************************************************************************************************************************************
     <SectionHeader("Lift Ram dimensions to stub pin in mm")>
     <Comment("lift config 0=old,1=single,2=pair,3=triple,4=scissor")>
-    Public LiftRamConfiguration As ELiftRamConfiguration = ELiftRamConfiguration.Old
+    Public LiftRamConfiguration As ELiftRamConfiguration = ELiftRamConfiguration.NotConfigured
 
     Public SideLiftRamTopPinY As Double = 0		'This variable in the original code was ValueTuple as 0,1623
     ''' <summary>
@@ -450,7 +450,7 @@ Public Class MachineDataType
     Public ZBoomLengthCentralSpan As Double = 0
     Public ZBoomLengthFirstSection As Double = 0
     <Comment("Special Boom deployment: Stub = 1, Fore = 2")>
-    Public SpecialBoomDeployment As EBoomDeployment = EBoomDeployment.Foreboom
+    Public SpecialBoomDeployment As EBoomDeployment = EBoomDeployment.Fore
 
     '*******************************************************************************************************************************************
     ' MEWP parameters  

@@ -1,6 +1,6 @@
 Imports TeldeVio.Protection.LiftRam
 Imports TeldeVio.Protection.MaxCapacity
-Imports TeldeVio.SharedSystemTypes
+Imports Support.SharedSystemTypes
 
 Namespace TeldeVio.DataFiles
 	''' <summary>

@@ -1,6 +1,6 @@
 Imports System.IO
 Imports TeldeVio.DataFiles.Tipping
-Imports TeldeVio.SharedSystemTypes
+Imports Support.SharedSystemTypes
 
 
 Namespace TeldeVio.DataFiles
@@ -78,11 +78,11 @@ Namespace TeldeVio.DataFiles
             ' ReSharper disable once UseObjectOrCollectionInitializer
             Using reader As New StreamReader(GetDataPath(EFileTypes.ERciBackStabilities), True)
 
-                'Read Checksum, then deserialise
+                'Read Checksum, then reset reader and deserialise
                 _checkSums(CInt(EFileTypes.ERciBackStabilities)) = ser.Deserialise(reader)
+                reader.BaseStream.Position = 0
+                reader.DiscardBufferedData()
 
-                ' This reads on from where the checksum read stopped rather than rewinding to the
-                ' start of the file.
                 SerializeDeserialize.DeserializeFromStream(RciBackStabilities, reader)
 
             End Using
@@ -136,7 +136,7 @@ Namespace TeldeVio.DataFiles
             ' Counterweight tipping entries are required only when a counterweight option is
             ' configured.
             Return (_tippingRecordCounters(EFileTypes.ETippingCalibrationRadial) > 0 And
-                    (PlannerData.CounterWeightOptions = ECounterWeightOptions.eNoCounterWeight _
+                    (PlannerData.CounterWeightOptions = ECounterWeightOptions.None _
                     OrElse _tippingRecordCounters(EFileTypes.ETippingCalibrationCWInRadial) > 0))
         End Function
 
@@ -145,7 +145,7 @@ Namespace TeldeVio.DataFiles
             ' ContainsKey.
             Return ((_tippingRecordCounters.ContainsKey(EFileTypes.ETippingCalibrationLuffLuff) AndAlso
                     _tippingRecordCounters(EFileTypes.ETippingCalibrationLuffLuff) > 0) And
-                    (PlannerData.CounterWeightOptions = ECounterWeightOptions.eNoCounterWeight _
+                    (PlannerData.CounterWeightOptions = ECounterWeightOptions.None _
                     OrElse (_tippingRecordCounters.ContainsKey(EFileTypes.ETippingCalibrationCWInLuffLuff) AndAlso
                     _tippingRecordCounters(EFileTypes.ETippingCalibrationCWInLuffLuff) > 0)))
         End Function

@@ -9,10 +9,10 @@ Public Class RciSettings
     Public ConfigurationId As String
 
     <Comment("HeightOnly = 0, Height/Slew/Wall = 1")> _
-    Public LimitOptions As SharedSystemTypes.EnumLimitOptions = SharedSystemTypes.EnumLimitOptions.StandardMonitoredLimits
+    Public LimitOptions As SharedSystemTypes.EnumLimitOptions = SharedSystemTypes.EnumLimitOptions.HeightSlewWall
 
     <Comment("PL-D slew encoder options,  ToothWithEncoder = 0, ToothWithSwitches = 1, EncoderWithSwitches = 2")> _
-    Public PldSlewSensorOptions As SharedSystemTypes.EnumPldSlewSensorOptions = SharedSystemTypes.EnumPldSlewSensorOptions.PldSlewToothWithEncoder
+    Public PldSlewSensorOptions As SharedSystemTypes.EnumPldSlewSensorOptions = SharedSystemTypes.EnumPldSlewSensorOptions.EncoderWithTooth
 
     ''' <summary>
     ''' VB converts True to -1 and False to 0. That is why Boolean fields are noted as -1/0, while
@@ -54,11 +54,11 @@ Public Class RciSettings
     ' Can have 8 options. Cant/slew Sensors (LDI) select the sensor fitted in UC, Turret or none
 
     <Comment("UC = 0, Turret = 1, None = 2")> _
-    Public CantGradSensorMount As SharedSystemTypes.TurretSensorMount = SharedSystemTypes.TurretSensorMount.InUc
+    Public CantGradSensorMount As SharedSystemTypes.TurretSensorMount = SharedSystemTypes.TurretSensorMount.UC
 
     ' Counter weight options
     <Comment("None = 0, Switched = 2")> _
-    Public CounterWeightOptions As SharedSystemTypes.ECounterWeightOptions = SharedSystemTypes.ECounterWeightOptions.ControlOff
+    Public CounterWeightOptions As SharedSystemTypes.ECounterWeightOptions = SharedSystemTypes.ECounterWeightOptions.None
 
     ' Special sensor options
     <Comment("None = 0, AltDipper = 1 Jib = 3 (sensor #4/#8)")> _
@@ -66,11 +66,11 @@ Public Class RciSettings
 
     ' Extension options
     <Comment("None = 0, Dipper = 1, Jib = 2")> _
-    Public ExtensionOpt As SharedSystemTypes.EExtensionOpt = SharedSystemTypes.EExtensionOpt.NoExtension
+    Public ExtensionOpt As SharedSystemTypes.EExtensionOpt = SharedSystemTypes.EExtensionOpt.None
 
     ' Road Rail Options
     <Comment("1 = PLC controls Road/Rail, 3 = RCI controls Road/Rail with 4 inputs")> _
-    Public RoadRailOptions As SharedSystemTypes.ERoadRailOptions = SharedSystemTypes.ERoadRailOptions.RciControlsRoadRail
+    Public RoadRailOptions As SharedSystemTypes.ERoadRailOptions = SharedSystemTypes.ERoadRailOptions.RCI
 
     ' Stabiliser options
     <Comment("None = 0, Plc = 1, Uc = 2, ExtendingTracks = 3")> _
@@ -629,7 +629,7 @@ Public Class RciSettings
     Public IsProximityWarningFitted As Boolean = False
 
     <Comment("0=no slew cuts, 1=On Unacknowledged Tags In Zone, 2=On All Tags In Zone")> _
-    Public SlewCutOnTagsInZone As SharedSystemTypes.ESlewCutOnTagsInZone = SharedSystemTypes.ESlewCutOnTagsInZone.NoSlewCutsAtAll
+    Public SlewCutOnTagsInZone As SharedSystemTypes.ESlewCutOnTagsInZone = SharedSystemTypes.ESlewCutOnTagsInZone.None
 
     '-----------------PLD Slew Prox Switch Settings-----------
 

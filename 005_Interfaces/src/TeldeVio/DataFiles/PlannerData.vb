@@ -1,4 +1,4 @@
-Imports TeldeVio.SharedSystemTypes
+Imports Support.SharedSystemTypes
 Imports SollaLin
 
 Namespace TeldeVio.DataFiles

@@ -8,5 +8,7 @@ Public Interface IInterpolatorPair
                             ByVal lowRecord As IInterpolationRecord, _
                             ByVal highRecord As IInterpolationRecord) As Double
 
+    Property IsHydraulicallyLimited As Boolean
+
 End Interface
 End Namespace

@@ -1,5 +1,5 @@
 Imports TeldeVio.Sensors
-Imports TeldeVio.SharedSystemTypes
+Imports Support.SharedSystemTypes
 
 Namespace TeldeVio.Protection.Arm
 
@@ -48,14 +48,14 @@ Namespace TeldeVio.Protection.Arm
         End Function
 
         Private Function HasNormalDipperWithQh() As Boolean
-            Return Not _arm.AltDipperFitted And ((_arm.HookConfigOption And EnumHookOn.QuickHitch) = EnumHookOn.QuickHitch)
+            Return Not _arm.AltDipperFitted And ((_arm.HookConfigOption And EnumHookOn.QH) = EnumHookOn.QH)
         End Function
 
         Private Function GetJibLength() As UInteger
             Dim jibLength As UInteger = 0
             ' The jib counts only for the alternative dipper jib sensor option with the jib
             ' attached; otherwise it adds 0.
-            If _dataAccess.SpecialSensorOpt = ESpecialSensorOpt.AlternativeDipperJib And _arm.JibAttached Then
+            If _dataAccess.SpecialSensorOpt = ESpecialSensorOpt.Jib And _arm.JibAttached Then
                 If Me._extensionsAndPressures.IsAllocated(SystemTypes.EAnalogInputChannels.Jib) Then
                     jibLength = CUInt(_dataAccess.AltDipJibLength + Me._extensionsAndPressures.MaxPressureOrLength(SystemTypes.EAnalogInputChannels.Jib))
                 Else

@@ -1,5 +1,5 @@
 Imports TeldeVio.Utilities
-Imports TeldeVio.SharedSystemTypes
+Imports Support.SharedSystemTypes
 Imports TeldeVio.Kernel
 
 Namespace TeldeVio.Protection.Arm
@@ -209,12 +209,12 @@ Namespace TeldeVio.Protection.Arm
             ' Alp1 and Alp2 are not implemented through IBoomConfigurations, so they are reached
             ' by late binding. A configuration type without them fails here at run time.
             Dim configurations As Object = _boomConfigurations
-            _hookPoints(EnumHookOn.ToeHooks) = Me._endPin
-            _hookPoints(EnumHookOn.QuickHitch) = _endPin
-            _hookPoints(EnumHookOn.AltDipperQH) = _endPin
+            _hookPoints(EnumHookOn.BP) = Me._endPin
+            _hookPoints(EnumHookOn.QH) = _endPin
+            _hookPoints(EnumHookOn.JIBLP) = _endPin
             ' The bucket lift points turn about the start pin, not the end pin.
-            _hookPoints(EnumHookOn.Bucket) = DirectCast(configurations.Alp1, VerticalPoint).RotateVertically(_boomAngles.Angle(_boom)) + _startPin
-            _hookPoints(EnumHookOn.Bucket2) = DirectCast(configurations.Alp2, VerticalPoint).RotateVertically(_boomAngles.Angle(_boom)) + _startPin
+            _hookPoints(EnumHookOn.ALP1) = DirectCast(configurations.Alp1, VerticalPoint).RotateVertically(_boomAngles.Angle(_boom)) + _startPin
+            _hookPoints(EnumHookOn.ALP2) = DirectCast(configurations.Alp2, VerticalPoint).RotateVertically(_boomAngles.Angle(_boom)) + _startPin
         End Sub
 
     End Class

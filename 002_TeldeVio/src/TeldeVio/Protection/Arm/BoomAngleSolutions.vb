@@ -1,4 +1,4 @@
-Imports TeldeVio.SharedSystemTypes
+Imports Support.SharedSystemTypes
 Imports TeldeVio.Utilities
 
 Namespace TeldeVio.Protection.Arm
@@ -37,7 +37,7 @@ Namespace TeldeVio.Protection.Arm
             _stubX = pradiusmm - stubPin.X
             ' Only the quick hitch shortens the radius. Example: radius 8000, stub pin X 500,
             ' hitch 300 gives stubX 7200.
-            If _hookPoint = EnumHookOn.QuickHitch Then
+            If _hookPoint = EnumHookOn.QH Then
                 _stubX -= _armConfigurations.QuickHitchLength
             End If
             _stubY = pheightmm - stubPin.Y
@@ -87,11 +87,11 @@ Namespace TeldeVio.Protection.Arm
         ''' point and its angle off the dipper axis.
         ''' </summary>
         Private Sub DipperLiftPoints(ByRef l3 As Double, ByRef alpToDipperAngle As Double)
-            If _hookPoint = EnumHookOn.CD4BucketHook Then
+            If _hookPoint = EnumHookOn.ALP1 Then
                 l3 = Math.Sqrt(_armConfigurations.LiftPointDipperAlpX * _armConfigurations.LiftPointDipperAlpX +
                                _armConfigurations.LiftPointDipperAlpY * _armConfigurations.LiftPointDipperAlpY)
                 alpToDipperAngle = Math.Atan2(_armConfigurations.LiftPointDipperAlpY, _armConfigurations.LiftPointDipperAlpX) * UtilityFunctions._180_DIV_PI
-            ElseIf _hookPoint = EnumHookOn.CD4Bucket2Hook Then
+            ElseIf _hookPoint = EnumHookOn.ALP2 Then
                 l3 = Math.Sqrt(_armConfigurations.LiftPointDipperAlp2X * _armConfigurations.LiftPointDipperAlp2X +
                                _armConfigurations.LiftPointDipperAlp2Y * _armConfigurations.LiftPointDipperAlp2Y)
                 alpToDipperAngle = Math.Atan2(_armConfigurations.LiftPointDipperAlp2Y, _armConfigurations.LiftPointDipperAlp2X) * UtilityFunctions._180_DIV_PI
@@ -102,11 +102,11 @@ Namespace TeldeVio.Protection.Arm
         End Sub
 
         Private Sub AltDipperLiftPoints(ByRef l3 As Double, ByRef alpToDipperAngle As Double)
-            If _hookPoint = EnumHookOn.CD4BucketHook Then
+            If _hookPoint = EnumHookOn.ALP1 Then
                 l3 = Math.Sqrt(_armConfigurations.LiftPointAltDipperAlpX * _armConfigurations.LiftPointAltDipperAlpX +
                                _armConfigurations.LiftPointAltDipperAlpY * _armConfigurations.LiftPointAltDipperAlpY)
                 alpToDipperAngle = Math.Atan2(_armConfigurations.LiftPointAltDipperAlpY, _armConfigurations.LiftPointAltDipperAlpX) * UtilityFunctions._180_DIV_PI
-            ElseIf _hookPoint = EnumHookOn.CD4Bucket2Hook Then
+            ElseIf _hookPoint = EnumHookOn.ALP2 Then
                 l3 = Math.Sqrt(_armConfigurations.LiftPointAltDipperAlp2X * _armConfigurations.LiftPointAltDipperAlp2X +
                                _armConfigurations.LiftPointAltDipperAlp2Y * _armConfigurations.LiftPointAltDipperAlp2Y)
                 alpToDipperAngle = Math.Atan2(_armConfigurations.LiftPointAltDipperAlp2Y, _armConfigurations.LiftPointAltDipperAlp2X) * UtilityFunctions._180_DIV_PI

@@ -154,7 +154,7 @@ Public MustInherit Partial Class VerticalBase
     For idx As Integer = 0 To boomList.Count - 1
       maxX = Math.Max(maxX, boomList(idx).Farthest)
     Next
-    Dim dipperBoom As Boom = FindBoom(SharedSystemTypes.EBooms.DipperBoom, boomList)
+    Dim dipperBoom As Boom = FindBoom(SharedSystemTypes.EBooms.Dipper, boomList)
     Return Math.Max(maxX, dipperBoom.StartPin.X + dipperBoom.TailLength * DipperKnuckleScaling) + StubBoomPin.X
   End Function
 
@@ -382,7 +382,7 @@ Public MustInherit Partial Class VerticalBase
 
   Public ReadOnly Property IsDipperArmHeadHigherThanTail As Boolean Implements IVertical.ITest.IsDipperArmHeadHigherThanTail
     Get
-      Return FindBoom(SharedSystemTypes.EBooms.DipperBoom, PreemptiveBoomList).Head.Y > FindBoom(SharedSystemTypes.EBooms.DipperBoom, PreemptiveBoomList).Tail.Y
+      Return FindBoom(SharedSystemTypes.EBooms.Dipper, PreemptiveBoomList).Head.Y > FindBoom(SharedSystemTypes.EBooms.Dipper, PreemptiveBoomList).Tail.Y
     End Get
   End Property
 
@@ -431,7 +431,7 @@ Public MustInherit Partial Class VerticalBase
   Public ReadOnly Property IsLoadBelowForeBoomPin As Boolean Implements IVertical.ITest.IsLoadBelowForeBoomPin
     Get
       ' The stub boom's end pin is where the next boom in the chain starts.
-      Return HookPointToStubPin.Y < FindBoom(SharedSystemTypes.EBooms.StubBoom, CurrentBoomList).EndPin.Y
+      Return HookPointToStubPin.Y < FindBoom(SharedSystemTypes.EBooms.Stub, CurrentBoomList).EndPin.Y
     End Get
   End Property
 
@@ -575,7 +575,7 @@ Public Class VerticalExcavator
 
 #Region "Variables"
   Dim _hookPoint As IHookPoint
-  Private _hookConfigOption As SharedSystemTypes.EnumHookConfigOption = SharedSystemTypes.EnumHookConfigOption.Rigging1Excavator
+  Private _hookConfigOption As SharedSystemTypes.EnumHookConfigOption = SharedSystemTypes.EnumHookConfigOption.Bp
   Private _altDipperFitted As Boolean = False
   Private _jibAttached As Boolean = False
   Private _stubBoomConfiguration As StubBoomConfiguration
@@ -600,23 +600,23 @@ Public Class VerticalExcavator
   ''' </summary>
   Protected Overrides Sub DetermineHook()
     Select Case _hookPoint.HookPoint
-      Case SharedSystemTypes.EnumHookOn.AltDipper_TopLiner
+      Case SharedSystemTypes.EnumHookOn.BP
         Dim dipperAtlDipperBoom As Boom = GetDipperAltDipperBoom()
         HookPointToStubPin = dipperAtlDipperBoom.EndPin
-      Case SharedSystemTypes.EnumHookOn.AltDipper_AltDipperJ
+      Case SharedSystemTypes.EnumHookOn.ALP1
         Dim dipperAtlDipperBoom As Boom = GetDipperAltDipperBoom()
         ' The boom's default indexed member gives its own point for this hook option, in place of
         ' the end pin.
-        HookPointToStubPin = dipperAtlDipperBoom(SharedSystemTypes.EnumHookOn.AltDipper_AltDipperJ)
-      Case SharedSystemTypes.EnumHookOn.QcChopperJ
+        HookPointToStubPin = dipperAtlDipperBoom(SharedSystemTypes.EnumHookOn.ALP1)
+      Case SharedSystemTypes.EnumHookOn.QH
         HookPointToStubPin = FindBoom(SharedSystemTypes.EBooms.QHitchHeight, CurrentBoomList).EndPin
-      Case SharedSystemTypes.EnumHookOn.TandTBoomlessJ
-        HookPointToStubPin = FindBoom(SharedSystemTypes.EBooms.JibBoom, CurrentBoomList).EndPin
-      Case SharedSystemTypes.EnumHookOn.Excavator_QuickStrike9T
+      Case SharedSystemTypes.EnumHookOn.JIBLP
+        HookPointToStubPin = FindBoom(SharedSystemTypes.EBooms.AltDipJib, CurrentBoomList).EndPin
+      Case SharedSystemTypes.EnumHookOn.ALP2
         Dim dipperAtlDipperBoom As Boom = GetDipperAltDipperBoom()
-        HookPointToStubPin = dipperAtlDipperBoom(SharedSystemTypes.EnumHookOn.Excavator_QuickStrike9T)
+        HookPointToStubPin = dipperAtlDipperBoom(SharedSystemTypes.EnumHookOn.ALP2)
       Case Else
-        HookPointToStubPin = FindBoom(SharedSystemTypes.EBooms.DipperBoom, CurrentBoomList).EndPin
+        HookPointToStubPin = FindBoom(SharedSystemTypes.EBooms.Dipper, CurrentBoomList).EndPin
     End Select
     HookPointToSlewCentre = HookPointToStubPin + StubBoomPin
   End Sub
@@ -625,9 +625,9 @@ Public Class VerticalExcavator
   ''' Returns Nothing when neither a dipper nor an alt dipper is in the current chain.
   ''' </summary>
   Private Function GetDipperAltDipperBoom() As Boom
-    Dim dipperBoom As Boom = FindBoom(SharedSystemTypes.EBooms.DipperBoom, CurrentBoomList)
+    Dim dipperBoom As Boom = FindBoom(SharedSystemTypes.EBooms.Dipper, CurrentBoomList)
     If dipperBoom Is Nothing Then
-      dipperBoom = FindBoom(SharedSystemTypes.EBooms.AltDipper, CurrentBoomList)
+      dipperBoom = FindBoom(SharedSystemTypes.EBooms.AltDipJib, CurrentBoomList)
     End If
     Return dipperBoom
   End Function
@@ -655,7 +655,7 @@ Public Class VerticalExcavator
     OverallArmCoG = New CoG(0, 0, 0, 0)
     For idx As Integer = 0 To CurrentBoomList.Count - 1
       OverallArmCoG += CurrentBoomList(idx).CoG
-      If CurrentBoomList(idx).BoomName = SharedSystemTypes.EBooms.AltDipper And _jibAttached Then
+      If CurrentBoomList(idx).BoomName = SharedSystemTypes.EBooms.AltDipJib And _jibAttached Then
         ' The ram CoG offsets are given from the alt dipper end pin. Adding that pin's X and Y
         ' moves them into the stub-pin frame used by the other boom CoGs.
         OverallArmCoG = OverallArmCoG + New CoG(_jibBoomConfiguration.AltDipJibRamCoG.Mass, _jibBoomConfiguration.AltDipJibRamCoG.X + CurrentBoomList(idx).EndPin.X, _
@@ -669,8 +669,8 @@ Public Class VerticalExcavator
   ''' and the hook default, then resolves to the AltDipper boom.
   ''' </summary>
   Protected Overrides Function FindBoom(boom As SharedSystemTypes.EBooms, booms As List(Of Boom)) As Boom
-    If boom = SharedSystemTypes.EBooms.DipperBoom And _altDipperFitted Then
-      boom = SharedSystemTypes.EBooms.AltDipper
+    If boom = SharedSystemTypes.EBooms.Dipper And _altDipperFitted Then
+      boom = SharedSystemTypes.EBooms.AltDipJib
     End If
     For idx As Integer = 0 To booms.Count - 1
       If booms(idx).BoomName = boom Then
@@ -715,7 +715,7 @@ Public Class VerticalExcavator
   ''' </summary>
   Public Overrides ReadOnly Property JibHeadHigherThanDipperHead As Boolean
     Get
-      Return _jibAttached AndAlso FindBoom(SharedSystemTypes.EBooms.JibBoom, PreemptiveBoomList).Head.Y > FindBoom(SharedSystemTypes.EBooms.DipperBoom, PreemptiveBoomList).Head.Y
+      Return _jibAttached AndAlso FindBoom(SharedSystemTypes.EBooms.AltDipJib, PreemptiveBoomList).Head.Y > FindBoom(SharedSystemTypes.EBooms.Dipper, PreemptiveBoomList).Head.Y
     End Get
   End Property
 
@@ -763,8 +763,8 @@ Public Class VerticalExcavator
     ' And binds tighter than Or, and Not applies only to _altDipperFitted. The boom is added when
     ' the QuickHitch3T flag is set without an alt dipper, or when the TandTBoomless flag is set
     ' with one. Each flag is tested bitwise, so other bits in the option do not matter.
-    If (_hookConfigOption And SharedSystemTypes.EnumHookConfigOption.QuickHitch3T) = SharedSystemTypes.EnumHookConfigOption.QuickHitch3T And Not _altDipperFitted Or
-       (_hookConfigOption And SharedSystemTypes.EnumHookConfigOption.TandTBoomless) = SharedSystemTypes.EnumHookConfigOption.TandTBoomless And _altDipperFitted Then
+    If (_hookConfigOption And SharedSystemTypes.EnumHookConfigOption.Qh) = SharedSystemTypes.EnumHookConfigOption.Qh And Not _altDipperFitted Or
+       (_hookConfigOption And SharedSystemTypes.EnumHookConfigOption.AltDipperQh) = SharedSystemTypes.EnumHookConfigOption.AltDipperQh And _altDipperFitted Then
       ' Both chains use the fixed zero angle from BoomAngleHorizontal, so this segment is
       ' identical in the current and preemptive chains. It is not tied to any analog channel.
       CurrentBoomList.Add(New Boom(SharedSystemTypes.EBooms.QHitchHeight, Nothing, _qHBoomConfiguration, _boomAngleHorizontal, ExtensionsAndPressures))
@@ -774,31 +774,31 @@ Public Class VerticalExcavator
 
   Private Sub ConfigureJibIfAttached()
     If _jibAttached Then
-      CurrentBoomList.Add(New Boom(SharedSystemTypes.EBooms.JibBoom, Protection.SystemTypes.EAnalogInputChannels.Jib, _jibBoomConfiguration, BoomAngleCurrent, ExtensionsAndPressures))
-      PreemptiveBoomList.Add(New Boom(SharedSystemTypes.EBooms.JibBoom, Protection.SystemTypes.EAnalogInputChannels.Jib, _jibBoomConfiguration, BoomAnglePreemptive, ExtensionsAndPressures))
+      CurrentBoomList.Add(New Boom(SharedSystemTypes.EBooms.AltDipJib, Protection.SystemTypes.EAnalogInputChannels.Jib, _jibBoomConfiguration, BoomAngleCurrent, ExtensionsAndPressures))
+      PreemptiveBoomList.Add(New Boom(SharedSystemTypes.EBooms.AltDipJib, Protection.SystemTypes.EAnalogInputChannels.Jib, _jibBoomConfiguration, BoomAnglePreemptive, ExtensionsAndPressures))
     End If
   End Sub
 
   Private Sub ConfigureDipperOrAltDipper()
     If _altDipperFitted Then
-      CurrentBoomList.Add(New Boom(SharedSystemTypes.EBooms.AltDipper, Protection.SystemTypes.EAnalogInputChannels.Dipper, _altDipperBoomConfiguration, BoomAngleCurrent, ExtensionsAndPressures))
-      PreemptiveBoomList.Add(New Boom(SharedSystemTypes.EBooms.AltDipper, Protection.SystemTypes.EAnalogInputChannels.Dipper, _altDipperBoomConfiguration, BoomAnglePreemptive, ExtensionsAndPressures))
+      CurrentBoomList.Add(New Boom(SharedSystemTypes.EBooms.AltDipJib, Protection.SystemTypes.EAnalogInputChannels.Dipper, _altDipperBoomConfiguration, BoomAngleCurrent, ExtensionsAndPressures))
+      PreemptiveBoomList.Add(New Boom(SharedSystemTypes.EBooms.AltDipJib, Protection.SystemTypes.EAnalogInputChannels.Dipper, _altDipperBoomConfiguration, BoomAnglePreemptive, ExtensionsAndPressures))
     Else
-      CurrentBoomList.Add(New Boom(SharedSystemTypes.EBooms.DipperBoom, Protection.SystemTypes.EAnalogInputChannels.Dipper, _dipperBoomConfiguration, BoomAngleCurrent, ExtensionsAndPressures))
-      PreemptiveBoomList.Add(New Boom(SharedSystemTypes.EBooms.DipperBoom, Protection.SystemTypes.EAnalogInputChannels.Dipper, _dipperBoomConfiguration, BoomAnglePreemptive, ExtensionsAndPressures))
+      CurrentBoomList.Add(New Boom(SharedSystemTypes.EBooms.Dipper, Protection.SystemTypes.EAnalogInputChannels.Dipper, _dipperBoomConfiguration, BoomAngleCurrent, ExtensionsAndPressures))
+      PreemptiveBoomList.Add(New Boom(SharedSystemTypes.EBooms.Dipper, Protection.SystemTypes.EAnalogInputChannels.Dipper, _dipperBoomConfiguration, BoomAnglePreemptive, ExtensionsAndPressures))
     End If
   End Sub
 
   Private Sub ConfigureForeIfFitted()
     If _foreBoomConfiguration.HasForeBoom Then
-      CurrentBoomList.Add(New Boom(SharedSystemTypes.EBooms.ForeBoom, Nothing, _foreBoomConfiguration, BoomAngleCurrent, ExtensionsAndPressures))
-      PreemptiveBoomList.Add(New Boom(SharedSystemTypes.EBooms.ForeBoom, Nothing, _foreBoomConfiguration, BoomAnglePreemptive, ExtensionsAndPressures))
+      CurrentBoomList.Add(New Boom(SharedSystemTypes.EBooms.Fore, Nothing, _foreBoomConfiguration, BoomAngleCurrent, ExtensionsAndPressures))
+      PreemptiveBoomList.Add(New Boom(SharedSystemTypes.EBooms.Fore, Nothing, _foreBoomConfiguration, BoomAnglePreemptive, ExtensionsAndPressures))
     End If
   End Sub
 
   Private Sub ConfigureStub()
-    CurrentBoomList.Add(New Boom(SharedSystemTypes.EBooms.StubBoom, Nothing, _stubBoomConfiguration, BoomAngleCurrent, ExtensionsAndPressures))
-    PreemptiveBoomList.Add(New Boom(SharedSystemTypes.EBooms.StubBoom, Nothing, _stubBoomConfiguration, BoomAnglePreemptive, ExtensionsAndPressures))
+    CurrentBoomList.Add(New Boom(SharedSystemTypes.EBooms.Stub, Nothing, _stubBoomConfiguration, BoomAngleCurrent, ExtensionsAndPressures))
+    PreemptiveBoomList.Add(New Boom(SharedSystemTypes.EBooms.Stub, Nothing, _stubBoomConfiguration, BoomAnglePreemptive, ExtensionsAndPressures))
   End Sub
 
   ''' <summary>

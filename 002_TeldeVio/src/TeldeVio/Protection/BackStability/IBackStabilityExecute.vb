@@ -1,6 +1,6 @@
 Imports TeldeVio.Protection.ZBoom.IZBoomMode.EzBoomPosition
-Imports TeldeVio.SharedSystemTypes.ECwtState
-Imports TeldeVio.SharedSystemTypes.EnumAxleLockState
+Imports Support.SharedSystemTypes.ECwtState
+Imports Support.SharedSystemTypes.EnumAxleLockState
 
 Namespace TeldeVio.Protection.BackStability
 

@@ -1,5 +1,5 @@
 Imports TeldeVio.InputOutput.OutputTypes
-Imports TeldeVio.SharedSystemTypes.ECwtState
+Imports Support.SharedSystemTypes.ECwtState
 
 Namespace TeldeVio.Protection.BackStability
 Public Interface IBackwardsStability

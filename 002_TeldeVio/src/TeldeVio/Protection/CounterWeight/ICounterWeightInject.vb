@@ -1,4 +1,4 @@
-Imports TeldeVio.SharedSystemTypes.ECwtState
+Imports Support.SharedSystemTypes.ECwtState
 
 Namespace TeldeVio.Protection.CounterWeight
 Public Interface ICounterWeightInject

@@ -1,4 +1,4 @@
-Imports TeldeVio.SharedSystemTypes
+Imports Support.SharedSystemTypes
 Imports TeldeVio.Utilities
 Imports TeldeVio.Protection.Arm.IVertical
 Imports TeldeVio.Protection.Arm
@@ -79,14 +79,14 @@ Public Class LiftRam
     Private Sub CalculateRamAct()
         ' Any other configuration leaves Ramact as it was, because Initialise does not reset it.
         Select Case DataAccess.LiftRamConfiguration
-            Case ELiftRamConfiguration.TwoSideRams
+            Case ELiftRamConfiguration.SidePair
                 ' Two equal side rams act as one ram with twice the lever arm.
                 Ramact = CalculateRamAct(_perpLengthSideRamToStubPin * 2)
 
-            Case ELiftRamConfiguration.OneCentreRam
+            Case ELiftRamConfiguration.SingleCentre
                 Ramact = CalculateRamAct(_perpLengthCentreRamToStubPin)
 
-            Case ELiftRamConfiguration.OneCentreAndTwoSideRams
+            Case ELiftRamConfiguration.SidePairAndCentre
                 Ramact = CalculateRamAct(2 * _perpLengthSideRamToStubPin + _perpLengthCentreRamToStubPin)
         End Select
     End Sub

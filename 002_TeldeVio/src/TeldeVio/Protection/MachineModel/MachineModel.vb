@@ -68,7 +68,7 @@ Partial Public Class MachineModel
         _turretCorners = New TurretCorners(_plannerDataAccess, _counterWeight)
         ' The turret's Sensor setter discards the value and the getter always returns
         ' CantGradOnTurret. This line does not change behaviour.
-        _turret.Sensor = SharedSystemTypes.TurretSensorMount.CantGradOnTurret
+        _turret.Sensor = SharedSystemTypes.TurretSensorMount.Turret
         _armUtilities = New ArmUtilities(verticalExcavator, extensionsAndPressures, plannerDataAccess)
     End Sub
 
@@ -104,7 +104,7 @@ Partial Public Class MachineModel
         _systemState.InTandLift = conditions.IsTandem
         ' Cleared on every update so an earlier alt dipper or jib angle cannot carry over.
         ' SetBoomAngles writes it again only when an alt dipper or a jib applies.
-        _boomAngle.FilteredCalibratedAngle(SharedSystemTypes.EBooms.AltDipper) = 0
+        _boomAngle.FilteredCalibratedAngle(SharedSystemTypes.EBooms.AltDipJib) = 0
         ' Both external extension channels are zeroed here first, so at most one of them is
         ' non-zero afterwards.
         GetExtensionConditon(conditions.ExtChecked, conditions.ExtnPos)
@@ -186,10 +186,10 @@ Partial Public Class MachineModel
 
     Private Sub GetCwtCondition(ByVal conditions As MachineConditions)
         If conditions.IsCwtOut Then
-            _counterWeight.Cwt = SharedSystemTypes.ECwtState.Out
+            _counterWeight.Cwt = SharedSystemTypes.ECwtState.Extended
             _systemState.Alt = SharedSystemTypes.ECwt.Out
         Else
-            _counterWeight.Cwt = SharedSystemTypes.ECwtState.In
+            _counterWeight.Cwt = SharedSystemTypes.ECwtState.Retracted
             _systemState.Alt = SharedSystemTypes.ECwt.Input
         End If
         _systemState.IsLoRail = conditions.IsLoRail
@@ -236,10 +236,10 @@ Partial Public Class MachineModel
     ''' angle goes to AltDipper or Dipper, depending on the fitted dipper.
     ''' </summary>
     Private Sub SetBoomAngles(ByVal boomAngles() As Double)
-        SetBoomAngle(SharedSystemTypes.EBooms.BoomArm, boomAngles(0))
-        SetBoomAngle(SharedSystemTypes.EBooms.Stick, boomAngles(1))
+        SetBoomAngle(SharedSystemTypes.EBooms.Stub, boomAngles(0))
+        SetBoomAngle(SharedSystemTypes.EBooms.Fore, boomAngles(1))
         If _systemState.AltDipperFitted Then
-            SetBoomAngle(SharedSystemTypes.EBooms.AltDipper, boomAngles(2))
+            SetBoomAngle(SharedSystemTypes.EBooms.AltDipJib, boomAngles(2))
         Else
             SetBoomAngle(SharedSystemTypes.EBooms.Dipper, boomAngles(2))
         End If
@@ -247,7 +247,7 @@ Partial Public Class MachineModel
         ' A fourth angle is used only when a jib is attached. It goes to AltDipper and replaces
         ' the third angle if that was written there too.
         If (boomAngles.Length >= 4) And _systemState.IsJibAttached Then
-            SetBoomAngle(SharedSystemTypes.EBooms.AltDipper, boomAngles(3))
+            SetBoomAngle(SharedSystemTypes.EBooms.AltDipJib, boomAngles(3))
         End If
     End Sub
 

@@ -1,7 +1,7 @@
 Imports TeldeVio.Protection.BackStability
 Imports TeldeVio.Protection.LiftPlan
 Imports TeldeVio.Protection.BoomMounting
-Imports TeldeVio.SharedSystemTypes
+Imports Support.SharedSystemTypes
 
 
 Namespace TeldeVio.Protection.MachineModel
@@ -44,7 +44,7 @@ Public Class SurrogateBackwardsStability : Implements TeldeVio.Protection.BackSt
         ' Is the machine stable?
         If _systemState.IsRoad Or _
             _systemState.StabiliserDuty Or _
-            _plannerDataAccess.LimitOptions = EnumLimitOptions.TipOnly Then
+            _plannerDataAccess.LimitOptions = EnumLimitOptions.HeightOnly Then
 
             ' In road mode, on stabiliser duty, or with TipOnly limits, backward stability is not
             ' checked and the machine is reported stable.

@@ -26,7 +26,7 @@ Public Class SurrogateSystemState : Implements TeldeVio.Protection.SystemState.I
     ''' </summary>
     Public Alt As SharedSystemTypes.ECwt = SharedSystemTypes.ECwt.Cwt20
     Public AltDipFitted As Boolean = False
-    Public LockState As SharedSystemTypes.EnumAxleLockState = SharedSystemTypes.EnumAxleLockState.Unlocked
+    Public LockState As SharedSystemTypes.EnumAxleLockState = SharedSystemTypes.EnumAxleLockState.AllUnlocked
     Public InTandLift As Boolean = False
     Public IsLul As Boolean = False
     Public IsLoRail As Boolean = False

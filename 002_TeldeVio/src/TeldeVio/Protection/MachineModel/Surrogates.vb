@@ -212,7 +212,7 @@ Public Class SurrogateTurret
     ''' </summary>
     Public Property Sensor() As SharedSystemTypes.TurretSensorMount Implements ITurret.Sensor
         Get
-            Return SharedSystemTypes.TurretSensorMount.CantGradOnTurret
+            Return SharedSystemTypes.TurretSensorMount.Turret
         End Get
         Set(ByVal Value As SharedSystemTypes.TurretSensorMount)
         End Set
@@ -274,7 +274,7 @@ Public Class SurrogateCounterWeight
     ''' <summary>
     ''' Starts In until Update sets it.
     ''' </summary>
-    Public Cwt As SharedSystemTypes.ECwtState = SharedSystemTypes.ECwtState.In
+    Public Cwt As SharedSystemTypes.ECwtState = SharedSystemTypes.ECwtState.Retracted
 
     Public Sub New(ByVal dataAccess As ICounterWeightDataAccess)
         _dataAccess = dataAccess
@@ -284,7 +284,7 @@ Public Class SurrogateCounterWeight
 
     Public ReadOnly Property AltData() As SharedSystemTypes.ECwt Implements ICounterWeightRead.AltData
         Get
-            If Cwt = SharedSystemTypes.ECwtState.Out Then
+            If Cwt = SharedSystemTypes.ECwtState.Extended Then
                 Return SharedSystemTypes.ECwt.Out
             End If
             Return SharedSystemTypes.ECwt.Input
@@ -295,7 +295,7 @@ Public Class SurrogateCounterWeight
         Get
             ' The extended CoG is used only when the state is Out. Every other state uses the
             ' retracted CoG.
-            If Cwt = SharedSystemTypes.ECwtState.Out Then
+            If Cwt = SharedSystemTypes.ECwtState.Extended Then
                 Return _dataAccess.CounterWeightExtendedCoGx
             Else
                 Return _dataAccess.CounterWeightCoGx

@@ -1,4 +1,4 @@
-Imports TeldeVio.SharedSystemTypes
+Imports Support.SharedSystemTypes
 Imports TeldeVio.Protection.ZBoom
 Imports TeldeVio.Protection.CoGs
 
@@ -282,13 +282,13 @@ Public Class MaxCapacity
         ApplyOffsetOrSwingBoomCap()
         ApplyZBoomCap()
 
-        If _hookPoint.HookPoint = EnumHookOn.HookPointJib Then
+        If _hookPoint.HookPoint = EnumHookOn.JIBLP Then
             ApplyJibExtensionCap()
-        ElseIf _hookPoint.HookPoint = EnumHookOn.HookPointH Then
+        ElseIf _hookPoint.HookPoint = EnumHookOn.QH Then
             ApplyQuickHitchCap()
-        ElseIf _hookPoint.HookPoint = EnumHookOn.HookPointAux1 Then
+        ElseIf _hookPoint.HookPoint = EnumHookOn.ALP1 Then
             ApplyAuxLiftPoint1Cap()
-        ElseIf _hookPoint.HookPoint = EnumHookOn.HookPointAux2 Then
+        ElseIf _hookPoint.HookPoint = EnumHookOn.ALP2 Then
             ApplyAuxLiftPoint2Cap()
         Else
             ApplyBucketLiftPointCap()

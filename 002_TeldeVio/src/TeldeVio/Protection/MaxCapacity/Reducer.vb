@@ -1,4 +1,4 @@
-Imports TeldeVio.SharedSystemTypes
+Imports Support.SharedSystemTypes
 
 Namespace TeldeVio.Protection.MaxCapacity
     ''' <summary>

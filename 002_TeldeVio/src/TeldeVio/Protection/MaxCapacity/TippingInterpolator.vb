@@ -1,5 +1,5 @@
 Imports TeldeVio.Utilities
-Imports TeldeVio.SharedSystemTypes
+Imports Support.SharedSystemTypes
 Imports TeldeVio.DataFiles.Tipping
 Imports TeldeVio.Protection.CoGs
 

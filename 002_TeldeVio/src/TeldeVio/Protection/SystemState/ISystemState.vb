@@ -1,4 +1,4 @@
-Imports TeldeVio.SharedSystemTypes.EnumAxleLockState
+Imports Support.SharedSystemTypes.EnumAxleLockState
 
 Namespace TeldeVio.Protection.SystemState
 Public Interface ISystemState

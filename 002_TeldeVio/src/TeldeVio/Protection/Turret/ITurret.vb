@@ -1,6 +1,6 @@
 Imports TeldeVio.Protection.SystemTypes
 Imports TeldeVio.Utilities
-Imports TeldeVio.SharedSystemTypes.TurretSensorMount
+Imports Support.SharedSystemTypes.TurretSensorMount
 
 Namespace TeldeVio.Protection.Turret
 ''' <summary>

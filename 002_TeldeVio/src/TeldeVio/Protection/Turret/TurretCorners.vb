@@ -68,7 +68,7 @@ Namespace TeldeVio.Protection.Turret
                                    ByVal slewAngle As Double) As Utilities.HorizontalPoint
             ' Counterweight state is read on every call; only the three rear corners move back
             ' when it is OverslewOverHeight, and the shift happens before rotation.
-            If _counterWeightRead.CwtState = TeldeVio.SharedSystemTypes.ECwtState.OverslewOverHeight And _
+            If _counterWeightRead.CwtState = Support.SharedSystemTypes.ECwtState.Extended And _
                (corner = TeldeVio.Protection.SystemTypes.ECorner.Cwt Or corner = TeldeVio.Protection.SystemTypes.ECorner.RearLeft Or corner = TeldeVio.Protection.SystemTypes.ECorner.RearRight) Then
                 Return (_corners(corner) + (_cwtExtension)).RotateHorizontally(slewAngle)
             Else

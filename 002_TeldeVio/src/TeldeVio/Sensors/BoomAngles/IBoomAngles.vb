@@ -1,6 +1,6 @@
 Imports TeldeVio.DataFiles
 Imports TeldeVio.Protection.SystemTypes
-Imports TeldeVio.SharedSystemTypes
+Imports Support.SharedSystemTypes
 Namespace TeldeVio.Sensors.BoomAngles
 
     ''' <summary>

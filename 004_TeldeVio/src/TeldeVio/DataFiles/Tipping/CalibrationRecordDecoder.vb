@@ -106,8 +106,8 @@ Public Class CalibrationRecordDecoder
     End Sub
 
     Private Function IsTwinUnlocked() As Boolean
-        Return TippingCalibration.AxleLock = SharedSystemTypes.EnumAxleLockState.Twin_forward Or _
-               TippingCalibration.AxleLock = SharedSystemTypes.EnumAxleLockState.Twin_reverse
+        Return TippingCalibration.AxleLock = SharedSystemTypes.EnumAxleLockState.FrontLockedRearUnlocked Or _
+               TippingCalibration.AxleLock = SharedSystemTypes.EnumAxleLockState.FrontUnlockedRearLocked
     End Function
 
     Private Sub GetPlusTippingLineVector(ByVal idx As Integer)

@@ -16,7 +16,7 @@ Namespace Interfaces.Protection.Arm
         End Interface
 
         Interface IRead
-            Default ReadOnly Property ToolActual(armEnvelope As Support.Protection.SystemTypes.EArmEnvelope) As HorizontalPoint()
+            ReadOnly Property ToolActual(armEnvelope As Support.Protection.SystemTypes.EArmEnvelope) As HorizontalPoint()
             ReadOnly Property ToolActual As HorizontalPoint()()
         End Interface
 

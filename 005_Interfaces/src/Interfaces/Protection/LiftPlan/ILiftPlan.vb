@@ -1,6 +1,6 @@
 Imports Support
 
-Namespace Interfaces.Protection.LiftPlan
+Namespace TeldeVio.Protection.LiftPlan
     Public Interface ILiftPlan
 
         ''' <summary>

@@ -1,6 +1,6 @@
 Imports Support.SharedSystemTypes
 
-Namespace Interfaces.Protection.LiftPlan
+Namespace TeldeVio.Protection.LiftPlan
     Public Module LiftPlanTypes
 
         ''' <summary>
@@ -54,7 +54,7 @@ Namespace Interfaces.Protection.LiftPlan
         ''' the original.
         ''' </summary>
         Public Structure ArmPlotResult
-            Public Highest As Double 'Top of hook upwards is positive
+            Public HighestTarget As Double 'Top of hook upwards is positive
             Public EndArmToSlewCentreAhead As Double 'Horizontal distance to be clear of before dynamic swapping direction
             Public HookToSlewCentre As VerticalCoordinate
             Public StubPinHeight As Double

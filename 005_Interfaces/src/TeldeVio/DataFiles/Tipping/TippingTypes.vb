@@ -170,11 +170,11 @@ Public Module TippingTypes
     ''' </summary>
     Public Const NoDimensions As Integer = 3 'Cant, Slope and Slew
 
-    Public Const OneWheelFileType As SharedSystemTypes.EFileTypes = SharedSystemTypes.EFileTypes.Tipping
-    Public Const TwoWheelFileType As SharedSystemTypes.EFileTypes = SharedSystemTypes.EFileTypes.Tipping2
+    Public Const OneWheelFileType As SharedSystemTypes.EFileTypes = SharedSystemTypes.EFileTypes.ETippingCalibrationRadial
+    Public Const TwoWheelFileType As SharedSystemTypes.EFileTypes = SharedSystemTypes.EFileTypes.ETippingCalibrationLuffLuff
 
-    Public Const OneWheelFileTypeCwt As SharedSystemTypes.EFileTypes = SharedSystemTypes.EFileTypes.TippAlt
-    Public Const TwoWheelFileTypeCwt As SharedSystemTypes.EFileTypes = SharedSystemTypes.EFileTypes.TippAlt2
+    Public Const OneWheelFileTypeCwt As SharedSystemTypes.EFileTypes = SharedSystemTypes.EFileTypes.ETippingCalibrationCWInRadial
+    Public Const TwoWheelFileTypeCwt As SharedSystemTypes.EFileTypes = SharedSystemTypes.EFileTypes.ETippingCalibrationCWInLuffLuff
 
     ''' <summary>
     ''' Value type: assigning or passing it copies every field.

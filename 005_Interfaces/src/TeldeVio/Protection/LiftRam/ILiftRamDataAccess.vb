@@ -31,5 +31,12 @@ Public Interface ILiftRamDataAccess
     ReadOnly Property ScissorLiftBackLinkFromStubY() As Double
     ReadOnly Property ScissorLiftBackLinkLength() As Double
     ReadOnly Property ScissorLiftTopLinkLength() As Double
+    ReadOnly Property Make() As String
+    ReadOnly Property Model() As String
+    ReadOnly Property SerialNumber() As String
+    Property IsRailCapable() As Boolean
+    ReadOnly Property IsPld() As Boolean
+    ReadOnly Property ConsolidatedDipperBoomCoGx() As Double
+    ReadOnly Property ConsolidatedDipperBoomCoGy() As Double
 End Interface
 End Namespace

@@ -3,6 +3,9 @@ Namespace TeldeVio.Protection.Turret
 ''' Turret dimensions use x and z members only. No y values are exposed.
 ''' </summary>
 Public Interface ITurretDataAccess
+    Inherits MaxCapacity.IMachineProperties
+    ReadOnly Property Make() As String
+    ReadOnly Property Model() As String
     ReadOnly Property TurretTailx() As Double
     ReadOnly Property TurretTailz() As Double
     ReadOnly Property TurretHeadx() As Double
