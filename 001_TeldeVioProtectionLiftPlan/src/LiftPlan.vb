@@ -1,7 +1,7 @@
 Option Explicit On
 Imports TeldeVio.Protection.BackStability
 Imports TeldeVio.Protection.MachineModel
-Imports Support.SharedSystemTypes
+Imports TeldeVio.SharedSystemTypes
 
 Partial Public Class LiftPlan
     Implements ILiftPlan

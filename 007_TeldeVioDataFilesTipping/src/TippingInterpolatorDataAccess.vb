@@ -1,5 +1,5 @@
 Imports TeldeVio.Utilities
-Imports Support.SharedSystemTypes
+Imports TeldeVio.SharedSystemTypes
 
 Public Class TippingInterpolatorDataAccess
   Implements IGenericInterpolatorDataAccess

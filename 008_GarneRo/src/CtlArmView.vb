@@ -4,7 +4,7 @@ Imports system.drawing.drawing2d
 Imports TeldeVio.Utilities
 Imports TeldeVio.Protection.Turret
 Imports TeldeVio.Protection.LiftPlan.LiftPlanTypes
-Imports Support.SharedSystemTypes
+Imports TeldeVio.SharedSystemTypes
 
 Public Class CtlArmView
 

@@ -1,7 +1,7 @@
 Imports TeldeVio.Protection.CounterWeight
 Imports TeldeVio.Protection.LiftPlan.LiftPlanTypes
 Imports TeldeVio.Protection.MaxCapacity
-Imports Support.SharedSystemTypes
+Imports TeldeVio.SharedSystemTypes
 Imports TeldeVio.Utilities
 
 ''' <summary>

@@ -1,6 +1,6 @@
 Imports TeldeVio.Protection
 Imports TeldeVio.Protection.BackStability
-Imports Support.SharedSystemTypes
+Imports TeldeVio.SharedSystemTypes
 
 Namespace TeldeVio.DataFiles
 

@@ -1,4 +1,4 @@
-Imports Support.SharedSystemTypes
+Imports TeldeVio.SharedSystemTypes
 Imports TeldeVio.Utilities
 
 Namespace TeldeVio.Protection

@@ -49,8 +49,8 @@ Namespace TeldeVio.Utilities
         Public Function RotateVertically(ByVal angleInDegrees As Double) As CoG
             Dim cosine As Double
             Dim sine As Double
-            cosine = TrigCache.Cosine(angleInDegrees * (Math.PI / 180))
-            sine = TrigCache.Sine(angleInDegrees * (Math.PI / 180))
+            cosine = TrigCache.Cosine(angleInDegrees * (System.Math.PI / 180))
+            sine = TrigCache.Sine(angleInDegrees * (System.Math.PI / 180))
             RotateVertically = New CoG(Me.Mass, Me.X * cosine - Me.Y * sine, _
                                        Me.X * sine + Me.Y * cosine, Me.Z)
         End Function
@@ -62,8 +62,8 @@ Namespace TeldeVio.Utilities
         Public Function RotateHorizontally(ByVal angleInDegrees As Double) As CoG
             Dim cosine As Double
             Dim sine As Double
-            cosine = TrigCache.Cosine(angleInDegrees * (Math.PI / 180))
-            sine = TrigCache.Sine(angleInDegrees * (Math.PI / 180))
+            cosine = TrigCache.Cosine(angleInDegrees * (System.Math.PI / 180))
+            sine = TrigCache.Sine(angleInDegrees * (System.Math.PI / 180))
             RotateHorizontally = New CoG(Me.Mass, Me.X * cosine - Me.Z * sine, Me.Y, _
                                          Me.X * sine + Me.Z * cosine)
         End Function
@@ -75,12 +75,12 @@ Namespace TeldeVio.Utilities
         Public Function ProjectToGroundPlane(ByVal cantAngleInDegrees As Double, ByVal gradAngleInDegrees As Double) As CoG
             Dim cosine As Double
             Dim sine As Double
-            cosine = TrigCache.Cosine(cantAngleInDegrees * (Math.PI / 180))
-            sine = TrigCache.Sine(cantAngleInDegrees * (Math.PI / 180))
+            cosine = TrigCache.Cosine(cantAngleInDegrees * (System.Math.PI / 180))
+            sine = TrigCache.Sine(cantAngleInDegrees * (System.Math.PI / 180))
             Dim Cosine2 As Double
             Dim Sine2 As Double
-            Cosine2 = TrigCache.Cosine(gradAngleInDegrees * (Math.PI / 180))
-            Sine2 = TrigCache.Sine(gradAngleInDegrees * (Math.PI / 180))
+            Cosine2 = TrigCache.Cosine(gradAngleInDegrees * (System.Math.PI / 180))
+            Sine2 = TrigCache.Sine(gradAngleInDegrees * (System.Math.PI / 180))
 
             Dim z1 As Double
             Dim x1 As Double
@@ -95,7 +95,7 @@ Namespace TeldeVio.Utilities
         ReadOnly Property Radius() As Double
             Get
                 ' Distance from the vertical axis; Y is ignored.
-                Return (Math.Sqrt(Math.Pow(Me.Z, 2) + Math.Pow(Me.X, 2)))
+                Return (System.Math.Sqrt(System.Math.Pow(Me.Z, 2) + System.Math.Pow(Me.X, 2)))
             End Get
         End Property
     End Class

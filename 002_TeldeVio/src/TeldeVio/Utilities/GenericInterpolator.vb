@@ -206,6 +206,51 @@ Namespace TeldeVio.Utilities
         End Function
 
 
+        ''' <summary>
+        ''' Walks the table as an odometer of below/above legs, one per dimension, and interpolates
+        ''' the leaves back up to one value. isWrap tells, per dimension, whether its keys wrap round.
+        ''' With no key pair for a dimension the result is 0.
+        ''' </summary>
+        Public Function Interpolate(ByVal values As IList(Of Double), ByVal isWrap As Boolean()) As Double
+            ThrowExceptionOnBadDimensionsOrEmpty(values)
+            _interpolationControls = New InterpolationControls(_noDimensions)
+
+            ' The key chosen for each dimension above the leaves.
+            Dim currentIndices As New List(Of Double)(New Double(_noDimensions - 2) {})
+            Dim currentDimension As Integer = 0
+
+            Do
+                ' Keys are fetched again on every visit, since the keys of deeper dimensions depend
+                ' on the indices chosen above them.
+                With _interpolationControls
+                    .HiLoKeys(currentDimension) = _dataAccess.GetHighLowKeys(values(currentDimension), isWrap(currentDimension), _
+                                                                             currentIndices.GetRange(0, currentDimension))
+                    If .HiLoKeys(currentDimension) Is Nothing Then Return 0
+
+                    If currentDimension < _noDimensions - 1 And .Leg(currentDimension) >= 0 Then
+                        currentIndices(currentDimension) = .HiLoKeys(currentDimension)(.Leg(currentDimension))
+                    End If
+                End With
+
+                If HaveInterpolatedBranch(currentDimension) Then
+                    If currentDimension > 0 Then currentDimension -= 1
+                    InterpolatePairsAndCalibrationValues(values(currentDimension + 1), currentDimension)
+                    SetNextLeg(currentDimension)
+                ElseIf HaveReachedBranch(currentDimension) Then
+                    currentDimension += 1
+                ElseIf HaveReachedLeaves(currentDimension) Then
+                    ' Stepping back stores the leaves' result in the parent's slot for its leg.
+                    If currentDimension > 0 Then currentDimension -= 1
+                    InterpolateLeavesAndCalibrationValues(values, currentDimension, currentIndices)
+                    SetNextLeg(currentDimension)
+                End If
+            Loop Until AllLegsComplete(currentDimension)
+
+            With _interpolationControls
+                Return InterpolateBetween(values(0), .CalibrationValues(0), .InterpolationResultPair(0)(0), .InterpolationResultPair(0)(1))
+            End With
+        End Function
+
         Private Sub ThrowExceptionOnBadDimensionsOrEmpty(ByVal values As System.Collections.Generic.IList(Of Double))
             ' Only the count is checked; BadData is private, so outside callers can catch it only
             ' as Exception.

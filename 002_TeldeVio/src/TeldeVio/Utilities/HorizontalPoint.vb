@@ -28,7 +28,7 @@ Namespace TeldeVio.Utilities
         Public ReadOnly Property Radius() As Double
             Get
                 If Not _radius.HasValue Then
-                    _radius = Math.Sqrt(Math.Pow(_z, 2) + Math.Pow(_x, 2))
+                    _radius = System.Math.Sqrt(System.Math.Pow(_z, 2) + System.Math.Pow(_x, 2))
                 End If
                 Return _radius.Value
             End Get
@@ -43,7 +43,7 @@ Namespace TeldeVio.Utilities
                 If Not _angle.HasValue Then
                     _angle = 0
                     If Radius > 0 Then
-                        _angle = Math.Acos(_x / Radius) * 180 / (Math.PI)
+                        _angle = System.Math.Acos(_x / Radius) * 180 / (System.Math.PI)
                     End If
                     If _z < 0 Then
                         _angle = 360 - _angle
@@ -65,8 +65,8 @@ Namespace TeldeVio.Utilities
         Public Function RotateHorizontally(ByVal angleInDegrees As Double) As Utilities.HorizontalPoint
             Dim cosine As Double
             Dim sine As Double
-            cosine = TrigCache.Cosine(angleInDegrees * (Math.PI / 180))
-            sine = TrigCache.Sine(angleInDegrees * (Math.PI / 180))
+            cosine = TrigCache.Cosine(angleInDegrees * (System.Math.PI / 180))
+            sine = TrigCache.Sine(angleInDegrees * (System.Math.PI / 180))
             RotateHorizontally = New Utilities.HorizontalPoint(Me.X * sine + Me.Z * cosine, Me.X * cosine - Me.Z * sine)
         End Function
 
@@ -105,7 +105,7 @@ Namespace TeldeVio.Utilities
             Dim dX As Double = endHorizontalPoint.X - startHorizontalPoint.X
             ' R is zero when both points coincide, and the result is then NaN. From (0, 0) to (z
             ' 3, x 4), R is 5 and the result is (z 0.6, x 0.8).
-            Dim R = Math.Sqrt(Math.Pow(dZ, 2) + Math.Pow(dX, 2))
+            Dim R = System.Math.Sqrt(System.Math.Pow(dZ, 2) + System.Math.Pow(dX, 2))
             Return New Utilities.HorizontalPoint(dZ / R, dX / R)
         End Function
 

@@ -52,6 +52,7 @@ Public Module Math
     ''' Wraps only once, so inputs must lie in -360..719: -90 gives 270 and 370 gives 10, but 800
     ''' gives 440.
     ''' </summary>
+    <System.Runtime.CompilerServices.Extension>
     Public Function Mod360(ByRef theVal As Integer) As Integer
         ' calculate r modulus 360
         If theVal < 0 Then

@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Imports System.IO
-Imports Support.SharedSystemTypes
+Imports TeldeVio.SharedSystemTypes
 Imports System
 Imports System.Object
 

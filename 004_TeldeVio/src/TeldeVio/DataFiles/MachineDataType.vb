@@ -1,4 +1,4 @@
-Imports Support.SharedSystemTypes
+Imports TeldeVio.SharedSystemTypes
 
 Namespace TeldeVio.DataFiles
 ''' <summary>

@@ -1,6 +1,6 @@
 Imports TeldeVio.Protection.LiftRam
 Imports TeldeVio.Protection.MaxCapacity
-Imports Support.SharedSystemTypes
+Imports TeldeVio.SharedSystemTypes
 
 Namespace TeldeVio.DataFiles
 	''' <summary>

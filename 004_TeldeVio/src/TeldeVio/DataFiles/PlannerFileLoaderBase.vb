@@ -1,6 +1,6 @@
 Imports System.IO
 Imports TeldeVio.DataFiles.Tipping
-Imports Support.SharedSystemTypes
+Imports TeldeVio.SharedSystemTypes
 
 
 Namespace TeldeVio.DataFiles

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Reflection
 Imports TeldeVio.Sites.EnumeratedTypes
-Imports Support.SharedSystemTypes
+Imports TeldeVio.SharedSystemTypes
 Imports MelveNia2
 
 Namespace TeldeVio.DataFiles

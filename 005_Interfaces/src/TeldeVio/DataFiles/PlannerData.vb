@@ -1,4 +1,4 @@
-Imports Support.SharedSystemTypes
+Imports TeldeVio.SharedSystemTypes
 Imports SollaLin
 
 Namespace TeldeVio.DataFiles

@@ -398,10 +398,10 @@ Public Class AngleBackStability
             ' sides. Cant is rounded to 0.1 before banding.
             If _slewAngles.FilteredCalibratedAngle < 180 Then
                 slewAngle = CInt(_slewAngles.FilteredCalibratedAngle)
-                cant = Math.Round(_cantGradAngles(Protection.SystemTypes.ECantGradType.Cant), 1)
+                cant = System.Math.Round(_cantGradAngles(Protection.SystemTypes.ECantGradType.Cant), 1)
             Else
                 slewAngle = 360 - CInt(_slewAngles.FilteredCalibratedAngle)
-                cant = -Math.Round(_cantGradAngles(Protection.SystemTypes.ECantGradType.Cant), 1)
+                cant = -System.Math.Round(_cantGradAngles(Protection.SystemTypes.ECantGradType.Cant), 1)
             End If
 
             If hookHeight / 1000 >= dataAccess.ExclusionZone Then

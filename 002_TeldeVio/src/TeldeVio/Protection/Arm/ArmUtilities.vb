@@ -1,5 +1,5 @@
 Imports TeldeVio.Sensors
-Imports Support.SharedSystemTypes
+Imports TeldeVio.SharedSystemTypes
 
 Namespace TeldeVio.Protection.Arm
 

@@ -1,5 +1,5 @@
 Imports TeldeVio.Utilities
-Imports Support.SharedSystemTypes
+Imports TeldeVio.SharedSystemTypes
 Imports TeldeVio.Kernel
 
 Namespace TeldeVio.Protection.Arm
@@ -45,7 +45,7 @@ Namespace TeldeVio.Protection.Arm
             _extensionsAndPressures = extensionsAndPressures
         End Sub
 
-        Public ReadOnly Property BoomType() As EBooms
+        Public ReadOnly Property BoomName() As EBooms
             Get
                 Return _boom
             End Get
@@ -143,7 +143,7 @@ Namespace TeldeVio.Protection.Arm
 
         Public ReadOnly Property BoomAngle() As Double
             Get
-                Return _boomAngles.Angle(_boom)
+                Return _boomAngles.FilteredCalibratedAngle(_boom)
             End Get
         End Property
 
@@ -154,7 +154,7 @@ Namespace TeldeVio.Protection.Arm
         ''' </summary>
         Public WriteOnly Property PreviousBoomAngle() As Double
             Set(ByVal value As Double)
-                _includedBoomAngle = 180 + _boomAngles.Angle(_boom) - value
+                _includedBoomAngle = 180 + _boomAngles.FilteredCalibratedAngle(_boom) - value
             End Set
         End Property
 
@@ -181,9 +181,9 @@ Namespace TeldeVio.Protection.Arm
             ' Length plus the live extension, which is added only when a channel is given and
             ' allocated. It is laid along X, rotated by the boom angle, then moved to the start
             ' pin. Example: length 2000 with extension 300 gives (2300, 0) before rotation.
-            _boomEnd = (New VerticalPoint(_boomConfigurations.Length + If(_analogChannel.HasValue AndAlso Me._extensionsAndPressures.IsAllocated(CType(_analogChannel, TeldeVio.Protection.SystemTypes.EAnalogInputChannels)), Me._extensionsAndPressures.FilteredAndCalibratedValue(CType(_analogChannel, TeldeVio.Protection.SystemTypes.EAnalogInputChannels)), 0), 0)).RotateVertically(_boomAngles.Angle(_boom)) + _startPin
+            _boomEnd = (New VerticalPoint(_boomConfigurations.Length + If(_analogChannel.HasValue AndAlso Me._extensionsAndPressures.IsAllocated(CType(_analogChannel, TeldeVio.Protection.SystemTypes.EAnalogInputChannels)), Me._extensionsAndPressures.FilteredAndCalibratedValue(CType(_analogChannel, TeldeVio.Protection.SystemTypes.EAnalogInputChannels)), 0), 0)).RotateVertically(_boomAngles.FilteredCalibratedAngle(_boom)) + _startPin
             ' The Y step turns with the same angle, so the end pin follows the boom.
-            _endPin = _boomEnd + _boomConfigurations.YStep.RotateVertically(_boomAngles.Angle(_boom))
+            _endPin = _boomEnd + _boomConfigurations.YStep.RotateVertically(_boomAngles.FilteredCalibratedAngle(_boom))
         End Sub
 
         Private Sub CalculateTail()
@@ -193,7 +193,7 @@ Namespace TeldeVio.Protection.Arm
         End Sub
 
         Private Sub CalculateCoG()
-            _cog = _boomConfigurations.PinToPinCoGAtZeroDegrees.RotateVertically(_boomAngles.Angle(_boom)) + _startPin
+            _cog = _boomConfigurations.PinToPinCoGAtZeroDegrees.RotateVertically(_boomAngles.FilteredCalibratedAngle(_boom)) + _startPin
         End Sub
 
         Private Sub CalculateHead()
@@ -202,7 +202,7 @@ Namespace TeldeVio.Protection.Arm
         End Sub
 
         Private Sub CalculateMonoboomBend()
-            _monoboomBend = _boomConfigurations.MonoBoomBendAtZeroDegrees.RotateVertically(_boomAngles.Angle(_boom)) + _startPin
+            _monoboomBend = _boomConfigurations.MonoBoomBendAtZeroDegrees.RotateVertically(_boomAngles.FilteredCalibratedAngle(_boom)) + _startPin
         End Sub
 
         Private Sub CalculateHookPoints()
@@ -213,8 +213,8 @@ Namespace TeldeVio.Protection.Arm
             _hookPoints(EnumHookOn.QH) = _endPin
             _hookPoints(EnumHookOn.JIBLP) = _endPin
             ' The bucket lift points turn about the start pin, not the end pin.
-            _hookPoints(EnumHookOn.ALP1) = DirectCast(configurations.Alp1, VerticalPoint).RotateVertically(_boomAngles.Angle(_boom)) + _startPin
-            _hookPoints(EnumHookOn.ALP2) = DirectCast(configurations.Alp2, VerticalPoint).RotateVertically(_boomAngles.Angle(_boom)) + _startPin
+            _hookPoints(EnumHookOn.ALP1) = DirectCast(configurations.Alp1, VerticalPoint).RotateVertically(_boomAngles.FilteredCalibratedAngle(_boom)) + _startPin
+            _hookPoints(EnumHookOn.ALP2) = DirectCast(configurations.Alp2, VerticalPoint).RotateVertically(_boomAngles.FilteredCalibratedAngle(_boom)) + _startPin
         End Sub
 
     End Class

@@ -52,8 +52,8 @@ Namespace TeldeVio.Protection.Arm
             l3 = _boomDetails(2).BoomLength
             l32 = l3 * l3
             s32 = stubX * stubX + stubY * stubY
-            s3 = Math.Sqrt(s32)
-            b3 = Math.Atan2(stubY, stubX) * UtilityFunctions._180_DIV_PI
+            s3 = System.Math.Sqrt(s32)
+            b3 = System.Math.Atan2(stubY, stubX) * SharedSystemTypes.Radtodeg
             Dim x As Double = 2 * l1 * l3
             ' A zero-length stub or dipper returns Nothing instead of dividing by zero.
             If x = 0 Then
@@ -65,7 +65,7 @@ Namespace TeldeVio.Protection.Arm
             End If
             ' Math.Acos gives NaN outside [-1, 1]. NaN fails every comparison below, so such a
             ' target ends in Nothing.
-            c3 = Math.Acos(x) * UtilityFunctions._180_DIV_PI
+            c3 = System.Math.Acos(x) * SharedSystemTypes.Radtodeg
             x = 2 * l1 * s3
             If x = 0 Then
                 Return Nothing
@@ -74,7 +74,7 @@ Namespace TeldeVio.Protection.Arm
             If x < -1 And x > 1 Then
                 Return Nothing
             End If
-            b2 = Math.Acos(x) * UtilityFunctions._180_DIV_PI
+            b2 = System.Math.Acos(x) * SharedSystemTypes.Radtodeg
             a1 = b2 + b3
             a3 = a1 + c3 - 180
             ' Limits are rounded to whole degrees by CInt, with halves going to even, before
@@ -111,8 +111,8 @@ Namespace TeldeVio.Protection.Arm
             l3 = _boomDetails(2).BoomLength
             l32 = l3 * l3
             s32 = stubX * stubX + stubY * stubY
-            s3 = Math.Sqrt(s32)
-            b3 = Math.Atan2(stubY, stubX) * UtilityFunctions._180_DIV_PI
+            s3 = System.Math.Sqrt(s32)
+            b3 = System.Math.Atan2(stubY, stubX) * SharedSystemTypes.Radtodeg
         End Sub
 
         Private Function CalculateStubAndDipperAngle(ByVal foreBoomAngle As Integer) As Double()
@@ -137,7 +137,7 @@ Namespace TeldeVio.Protection.Arm
             If x < -1 Or x > 1 Then
                 Return False
             End If
-            c3 = Math.Acos(x) * UtilityFunctions._180_DIV_PI
+            c3 = System.Math.Acos(x) * SharedSystemTypes.Radtodeg
             ' The stub angle is b1 + b2 + b3. The fore angle is the stub angle plus the included
             ' angle minus 180. c5 is checked against the dipper limits.
             a3 = b2 + b3 + c3 - 180
@@ -157,7 +157,7 @@ Namespace TeldeVio.Protection.Arm
             If x < -1 Or x > 1 Then
                 Return False
             End If
-            b1 = Math.Acos(x) * UtilityFunctions._180_DIV_PI
+            b1 = System.Math.Acos(x) * SharedSystemTypes.Radtodeg
             Return True
         End Function
 
@@ -168,7 +168,7 @@ Namespace TeldeVio.Protection.Arm
             If s22 < 0 Then
                 Return False
             End If
-            s2 = Math.Sqrt(s22)
+            s2 = System.Math.Sqrt(s22)
             Dim x As Double = 2 * s2 * s3
             If x = 0 Then
                 Return False
@@ -177,7 +177,7 @@ Namespace TeldeVio.Protection.Arm
             If x < -1 Or x > 1 Then
                 Return False
             End If
-            b2 = Math.Acos(x) * UtilityFunctions._180_DIV_PI
+            b2 = System.Math.Acos(x) * SharedSystemTypes.Radtodeg
             Return True
         End Function
 

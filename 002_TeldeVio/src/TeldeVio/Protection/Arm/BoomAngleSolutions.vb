@@ -1,4 +1,4 @@
-Imports Support.SharedSystemTypes
+Imports TeldeVio.SharedSystemTypes
 Imports TeldeVio.Utilities
 
 Namespace TeldeVio.Protection.Arm
@@ -60,8 +60,8 @@ Namespace TeldeVio.Protection.Arm
             ' This must follow PrepareStubForeDipperData, which resizes to three entries and
             ' discards any jib entry.
             ReDim Preserve _boomDetails(3)
-            Dim jibEndFixedPoint As Double = Math.Sqrt((_armConfigurations.AltDipJibLength + _jibExtension) ^ 2 + _armConfigurations.AltDipJibOffsetStepY ^ 2)
-            Dim jibOffsetAngle As Double = Math.Atan2(_armConfigurations.AltDipJibOffsetStepY, (_armConfigurations.AltDipJibLength + _jibExtension)) * UtilityFunctions._180_DIV_PI
+            Dim jibEndFixedPoint As Double = System.Math.Sqrt((_armConfigurations.AltDipJibLength + _jibExtension) ^ 2 + _armConfigurations.AltDipJibOffsetStepY ^ 2)
+            Dim jibOffsetAngle As Double = System.Math.Atan2(_armConfigurations.AltDipJibOffsetStepY, (_armConfigurations.AltDipJibLength + _jibExtension)) * SharedSystemTypes.Radtodeg
             _boomDetails(3).BoomLength = jibEndFixedPoint
             _boomDetails(3).MinIncludedAngle = _armConfigurations.AltDipJibMinAngleRelativeToStubFore - jibOffsetAngle
             _boomDetails(3).MaxIncludedAngle = _armConfigurations.AltDipJibMaxAngleRelativeToStubFore - jibOffsetAngle
@@ -88,32 +88,32 @@ Namespace TeldeVio.Protection.Arm
         ''' </summary>
         Private Sub DipperLiftPoints(ByRef l3 As Double, ByRef alpToDipperAngle As Double)
             If _hookPoint = EnumHookOn.ALP1 Then
-                l3 = Math.Sqrt(_armConfigurations.LiftPointDipperAlpX * _armConfigurations.LiftPointDipperAlpX +
+                l3 = System.Math.Sqrt(_armConfigurations.LiftPointDipperAlpX * _armConfigurations.LiftPointDipperAlpX +
                                _armConfigurations.LiftPointDipperAlpY * _armConfigurations.LiftPointDipperAlpY)
-                alpToDipperAngle = Math.Atan2(_armConfigurations.LiftPointDipperAlpY, _armConfigurations.LiftPointDipperAlpX) * UtilityFunctions._180_DIV_PI
+                alpToDipperAngle = System.Math.Atan2(_armConfigurations.LiftPointDipperAlpY, _armConfigurations.LiftPointDipperAlpX) * SharedSystemTypes.Radtodeg
             ElseIf _hookPoint = EnumHookOn.ALP2 Then
-                l3 = Math.Sqrt(_armConfigurations.LiftPointDipperAlp2X * _armConfigurations.LiftPointDipperAlp2X +
+                l3 = System.Math.Sqrt(_armConfigurations.LiftPointDipperAlp2X * _armConfigurations.LiftPointDipperAlp2X +
                                _armConfigurations.LiftPointDipperAlp2Y * _armConfigurations.LiftPointDipperAlp2Y)
-                alpToDipperAngle = Math.Atan2(_armConfigurations.LiftPointDipperAlp2Y, _armConfigurations.LiftPointDipperAlp2X) * UtilityFunctions._180_DIV_PI
+                alpToDipperAngle = System.Math.Atan2(_armConfigurations.LiftPointDipperAlp2Y, _armConfigurations.LiftPointDipperAlp2X) * SharedSystemTypes.Radtodeg
             Else
-                l3 = Math.Sqrt((_armConfigurations.DipperLength + _dipperExtension) ^ 2 + _armConfigurations.DipperOffsetStepY ^ 2)
-                alpToDipperAngle = Math.Atan2(_armConfigurations.DipperOffsetStepY, _armConfigurations.DipperLength + _dipperExtension) * UtilityFunctions._180_DIV_PI
+                l3 = System.Math.Sqrt((_armConfigurations.DipperLength + _dipperExtension) ^ 2 + _armConfigurations.DipperOffsetStepY ^ 2)
+                alpToDipperAngle = System.Math.Atan2(_armConfigurations.DipperOffsetStepY, _armConfigurations.DipperLength + _dipperExtension) * SharedSystemTypes.Radtodeg
             End If
         End Sub
 
         Private Sub AltDipperLiftPoints(ByRef l3 As Double, ByRef alpToDipperAngle As Double)
             If _hookPoint = EnumHookOn.ALP1 Then
-                l3 = Math.Sqrt(_armConfigurations.LiftPointAltDipperAlpX * _armConfigurations.LiftPointAltDipperAlpX +
+                l3 = System.Math.Sqrt(_armConfigurations.LiftPointAltDipperAlpX * _armConfigurations.LiftPointAltDipperAlpX +
                                _armConfigurations.LiftPointAltDipperAlpY * _armConfigurations.LiftPointAltDipperAlpY)
-                alpToDipperAngle = Math.Atan2(_armConfigurations.LiftPointAltDipperAlpY, _armConfigurations.LiftPointAltDipperAlpX) * UtilityFunctions._180_DIV_PI
+                alpToDipperAngle = System.Math.Atan2(_armConfigurations.LiftPointAltDipperAlpY, _armConfigurations.LiftPointAltDipperAlpX) * SharedSystemTypes.Radtodeg
             ElseIf _hookPoint = EnumHookOn.ALP2 Then
-                l3 = Math.Sqrt(_armConfigurations.LiftPointAltDipperAlp2X * _armConfigurations.LiftPointAltDipperAlp2X +
+                l3 = System.Math.Sqrt(_armConfigurations.LiftPointAltDipperAlp2X * _armConfigurations.LiftPointAltDipperAlp2X +
                                _armConfigurations.LiftPointAltDipperAlp2Y * _armConfigurations.LiftPointAltDipperAlp2Y)
-                alpToDipperAngle = Math.Atan2(_armConfigurations.LiftPointAltDipperAlp2Y, _armConfigurations.LiftPointAltDipperAlp2X) * UtilityFunctions._180_DIV_PI
+                alpToDipperAngle = System.Math.Atan2(_armConfigurations.LiftPointAltDipperAlp2Y, _armConfigurations.LiftPointAltDipperAlp2X) * SharedSystemTypes.Radtodeg
             Else
                 ' The alternative dipper uses no extension here.
-                l3 = Math.Sqrt(_armConfigurations.AltDipJibLength ^ 2 + _armConfigurations.DipperOffsetStepY ^ 2)
-                alpToDipperAngle = Math.Atan2(_armConfigurations.DipperOffsetStepY, _armConfigurations.AltDipJibLength) * UtilityFunctions._180_DIV_PI
+                l3 = System.Math.Sqrt(_armConfigurations.AltDipJibLength ^ 2 + _armConfigurations.DipperOffsetStepY ^ 2)
+                alpToDipperAngle = System.Math.Atan2(_armConfigurations.DipperOffsetStepY, _armConfigurations.AltDipJibLength) * SharedSystemTypes.Radtodeg
             End If
         End Sub
 

@@ -1,5 +1,5 @@
 Imports TeldeVio.Utilities
-Imports Support.SharedSystemTypes
+Imports TeldeVio.SharedSystemTypes
 Imports System.Collections.Generic
 Imports TeldeVio.InputOutput
 

@@ -8,6 +8,7 @@ Public MustInherit Partial Class VerticalBase
   Implements IVertical.IExecute, IVertical.IInject, IVertical.ITest, IVertical.ISetup, IVertical.IPlot
 
 #Region "Variables"
+  Private Const DipperKnuckleScaling As Double = 0.67
   Protected OverallArmCoG As CoG = New CoG(0, 0, 0, 0)
   Protected StubBoomPin As VerticalPoint
   Private _endArmToSlewCentreAhead As Double = 0
@@ -121,8 +122,8 @@ Public MustInherit Partial Class VerticalBase
   ''' </summary>
   Private Sub DetermineArmStopped()
     ' Uses the last boom of each list, whichever boom that is for the fitted configuration.
-    _armStopped = Math.Abs(CurrentBoomList(CurrentBoomList.Count - 1).EndPin.X - PreemptiveBoomList(PreemptiveBoomList.Count - 1).EndPin.X) < 10 And _
-                  Math.Abs(CurrentBoomList(CurrentBoomList.Count - 1).EndPin.Y - PreemptiveBoomList(PreemptiveBoomList.Count - 1).EndPin.Y) < 10
+    _armStopped = System.Math.Abs(CurrentBoomList(CurrentBoomList.Count - 1).EndPin.X - PreemptiveBoomList(PreemptiveBoomList.Count - 1).EndPin.X) < 10 And _
+                  System.Math.Abs(CurrentBoomList(CurrentBoomList.Count - 1).EndPin.Y - PreemptiveBoomList(PreemptiveBoomList.Count - 1).EndPin.Y) < 10
   End Sub
 
   ''' <summary>
@@ -152,10 +153,10 @@ Public MustInherit Partial Class VerticalBase
   Private Function FindFarthestBoom(boomList As List(Of Boom)) As Double
     Dim maxX As Double = 0
     For idx As Integer = 0 To boomList.Count - 1
-      maxX = Math.Max(maxX, boomList(idx).Farthest)
+      maxX = System.Math.Max(maxX, boomList(idx).Farthest)
     Next
     Dim dipperBoom As Boom = FindBoom(SharedSystemTypes.EBooms.Dipper, boomList)
-    Return Math.Max(maxX, dipperBoom.StartPin.X + dipperBoom.TailLength * DipperKnuckleScaling) + StubBoomPin.X
+    Return System.Math.Max(maxX, dipperBoom.StartPin.X + dipperBoom.TailLength * DipperKnuckleScaling) + StubBoomPin.X
   End Function
 
   ''' <summary>

@@ -1,6 +1,6 @@
 Imports TeldeVio.Protection.ZBoom.IZBoomMode.EzBoomPosition
-Imports Support.SharedSystemTypes.ECwtState
-Imports Support.SharedSystemTypes.EnumAxleLockState
+Imports TeldeVio.SharedSystemTypes.ECwtState
+Imports TeldeVio.SharedSystemTypes.EnumAxleLockState
 
 Namespace TeldeVio.Protection.BackStability
 

@@ -1,5 +1,5 @@
 Imports TeldeVio.InputOutput.OutputTypes
-Imports Support.SharedSystemTypes.ECwtState
+Imports TeldeVio.SharedSystemTypes.ECwtState
 
 Namespace TeldeVio.Protection.BackStability
 Public Interface IBackwardsStability

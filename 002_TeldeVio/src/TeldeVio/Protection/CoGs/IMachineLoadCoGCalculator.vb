@@ -22,6 +22,10 @@ Public Interface IMachineLoadCoGCalculator
     Interface IRead
         ReadOnly Property ArmCog() As CoG
         ReadOnly Property ArmTurretCwtCoG() As CoG
+        ReadOnly Property CraneCog() As CoG
+        ReadOnly Property CraneCoGr() As Double
+        ReadOnly Property LoadCog() As CoG
+        ReadOnly Property LoadCoGr() As Double
     End Interface
 
     Interface IExecute

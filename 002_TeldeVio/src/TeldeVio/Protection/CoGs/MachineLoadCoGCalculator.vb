@@ -40,7 +40,7 @@ Public Class MachineLoadCoGCalculator
     ''' Values injected through IInject are overwritten by the next Calculate, except the radii
     ''' noted there.
     ''' </summary>
-    Public Property CraneCog As CoG Implements IMachineLoadCoGCalculator.IInject.CraneCog
+    Public Property CraneCog As CoG Implements IMachineLoadCoGCalculator.IInject.CraneCog, IMachineLoadCoGCalculator.IRead.CraneCog
         Get
             Return _craneCog
         End Get
@@ -49,7 +49,7 @@ Public Class MachineLoadCoGCalculator
         End Set
     End Property
 
-    Public Property CraneCoGr As Double Implements IMachineLoadCoGCalculator.IInject.CraneCoGr
+    Public Property CraneCoGr As Double Implements IMachineLoadCoGCalculator.IInject.CraneCoGr, IMachineLoadCoGCalculator.IRead.CraneCoGr
         Get
             Return _craneCoGr
         End Get
@@ -58,7 +58,7 @@ Public Class MachineLoadCoGCalculator
         End Set
     End Property
 
-    Public Property LoadCog As CoG Implements IMachineLoadCoGCalculator.IInject.LoadCog
+    Public Property LoadCog As CoG Implements IMachineLoadCoGCalculator.IInject.LoadCog, IMachineLoadCoGCalculator.IRead.LoadCog
         Get
             Return _loadCog
         End Get
@@ -67,7 +67,7 @@ Public Class MachineLoadCoGCalculator
         End Set
     End Property
 
-    Public Property LoadCoGr As Double Implements IMachineLoadCoGCalculator.IInject.LoadCoGr
+    Public Property LoadCoGr As Double Implements IMachineLoadCoGCalculator.IInject.LoadCoGr, IMachineLoadCoGCalculator.IRead.LoadCoGr
         Get
             Return _loadCoGr
         End Get

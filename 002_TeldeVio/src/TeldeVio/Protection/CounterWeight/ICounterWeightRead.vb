@@ -1,4 +1,4 @@
-Imports Support.SharedSystemTypes.ECwtState
+Imports TeldeVio.SharedSystemTypes.ECwtState
 
 Namespace TeldeVio.Protection.CounterWeight
 

@@ -3,6 +3,8 @@ Namespace TeldeVio.Protection.LiftRam
 ''' Holds the definition of the lift ram interface.
 ''' </summary>
 Public Interface ILiftRam
+    ReadOnly Property LoadMass() As Double
+    ReadOnly Property HydLoadMax() As Double
 
     ''' <summary>
     ''' Read-only ram results: area, pressure, lever arms, and the arm and load moments.
@@ -12,6 +14,7 @@ Public Interface ILiftRam
         ReadOnly Property RamAreaFull() As Double
         ReadOnly Property LoadLimit() As Double
         ReadOnly Property PressBar() As Double
+        ReadOnly Property HydLoadMax() As Double
         ReadOnly Property LengthSideRam() As Double
         ReadOnly Property MomentOfArmload() As Double
         ReadOnly Property ScissorRamMultiplier() As Double

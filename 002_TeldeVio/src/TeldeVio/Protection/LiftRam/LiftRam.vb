@@ -1,6 +1,6 @@
-Imports Support.SharedSystemTypes
+Imports TeldeVio.SharedSystemTypes
 Imports TeldeVio.Utilities
-Imports TeldeVio.Protection.Arm.IVertical
+Imports ITest = TeldeVio.Protection.Arm.IVertical.ITest
 Imports TeldeVio.Protection.Arm
 Imports TeldeVio.Protection
 
@@ -130,7 +130,7 @@ Public Class LiftRam
     End Function
 
     Private Function LengthRam(ByVal liftRamTopPin As VerticalPoint, liftRamFootPin As VerticalPoint) As Double
-        Return Math.Sqrt(Math.Pow(liftRamTopPin.X - liftRamFootPin.X, 2) + Math.Pow(liftRamTopPin.Y - liftRamFootPin.Y, 2))
+        Return System.Math.Sqrt(System.Math.Pow(liftRamTopPin.X - liftRamFootPin.X, 2) + System.Math.Pow(liftRamTopPin.Y - liftRamFootPin.Y, 2))
     End Function
 
 End Class

@@ -129,7 +129,7 @@ Public MustInherit Class LiftRamBase
         End Get
     End Property
 
-    Public ReadOnly Property HydLoadMax() As Double Implements ILiftRam.IRead.HydLoadMax
+    Public ReadOnly Property HydLoadMax() As Double Implements ILiftRam.IRead.HydLoadMax, ILiftRam.HydLoadMax
         Get
             Return _hydLoadMax
         End Get
@@ -146,7 +146,7 @@ Public MustInherit Class LiftRamBase
 
 #Region " Implementation of ILiftRam.IInject "
 
-    Public Property LoadMass() As Double Implements ILiftRam.IInject.LoadMass
+    Public Property LoadMass() As Double Implements ILiftRam.IInject.LoadMass, ILiftRam.LoadMass
         Get
             Return _loadMass
         End Get

@@ -4,7 +4,7 @@ Imports TeldeVio.Sensors.BoomAngles
 Imports TeldeVio.Protection.Turret
 Imports TeldeVio.Utilities
 Imports TeldeVio.Protection.Height
-Imports TeldeVio.Protection.Arm.IVertical
+Imports IPlot = TeldeVio.Protection.Arm.IVertical.IPlot
 Imports TeldeVio.Protection.SystemState
 Imports TeldeVio.Protection.CoGs
 Imports TeldeVio.Protection.MaxCapacity
@@ -28,6 +28,7 @@ Partial Public Class MachineModel
     Private ReadOnly _plannerDataAccess As IPlannerDataAccess
     Private ReadOnly _turretCorners As TurretCorners
     Private ReadOnly _armUtilities As ArmUtilities
+    Private ReadOnly _verticalExcavator As VerticalExcavator
     ''' <summary>
     ''' Overwritten by each CalculateMaxCapSolutionForBoomAngles call, so it holds only the result
     ''' of the last call.
@@ -136,15 +137,15 @@ Partial Public Class MachineModel
 
     Private Sub GetExtensionConditon(ByVal extChecked As Boolean, ByVal extnPos As Double)
         'Set external Extensions to zero
-        _extensionsAndPressures.ExtensionOrPressure(SystemTypes.EAnalogInputChannels.ExternalExtensionPosition1) = 0
-        _extensionsAndPressures.ExtensionOrPressure(SystemTypes.EAnalogInputChannels.ExternalExtensionPosition2) = 0
+        _extensionsAndPressures.ExtensionOrPressure(SystemTypes.EAnalogInputChannels.Dipper) = 0
+        _extensionsAndPressures.ExtensionOrPressure(SystemTypes.EAnalogInputChannels.Jib) = 0
         If extChecked Then
             ' Option External1 writes channel 2 and External2 writes channel 1. Any other option
             ' leaves both channels at zero even when Ext is checked.
-            If _plannerDataAccess.ExtensionOpt = SharedSystemTypes.EExtensionOpt.External1 Then
-                _extensionsAndPressures.ExtensionOrPressure(SystemTypes.EAnalogInputChannels.ExternalExtensionPosition2) = extnPos
-            ElseIf _plannerDataAccess.ExtensionOpt = SharedSystemTypes.EExtensionOpt.External2 Then
-                _extensionsAndPressures.ExtensionOrPressure(SystemTypes.EAnalogInputChannels.ExternalExtensionPosition1) = extnPos
+            If _plannerDataAccess.ExtensionOpt = SharedSystemTypes.EExtensionOpt.Jib Then
+                _extensionsAndPressures.ExtensionOrPressure(SystemTypes.EAnalogInputChannels.Jib) = extnPos
+            ElseIf _plannerDataAccess.ExtensionOpt = SharedSystemTypes.EExtensionOpt.Dipper Then
+                _extensionsAndPressures.ExtensionOrPressure(SystemTypes.EAnalogInputChannels.Dipper) = extnPos
             End If
         End If
     End Sub
@@ -187,10 +188,10 @@ Partial Public Class MachineModel
     Private Sub GetCwtCondition(ByVal conditions As MachineConditions)
         If conditions.IsCwtOut Then
             _counterWeight.Cwt = SharedSystemTypes.ECwtState.Extended
-            _systemState.Alt = SharedSystemTypes.ECwt.Out
+            _systemState.Alt = SharedSystemTypes.ECwt.WithCwt
         Else
             _counterWeight.Cwt = SharedSystemTypes.ECwtState.Retracted
-            _systemState.Alt = SharedSystemTypes.ECwt.Input
+            _systemState.Alt = SharedSystemTypes.ECwt.NoCwt
         End If
         _systemState.IsLoRail = conditions.IsLoRail
     End Sub
@@ -295,11 +296,11 @@ Partial Public Class MachineModel
     Public Function GetDipperExtension() As Integer
         ' Extensions are in 0.01 m units, so 129 means 1.29 m. CInt rounds to the nearest integer,
         ' with halves going to the even value.
-        Return CInt(_extensionsAndPressures.ExtensionOrPressure(SystemTypes.EAnalogInputChannels.ExternalExtensionPosition1))
+        Return CInt(_extensionsAndPressures.ExtensionOrPressure(SystemTypes.EAnalogInputChannels.Dipper))
     End Function
 
     Public Function GetJibExtension() As Integer
-        Return CInt(_extensionsAndPressures.ExtensionOrPressure(SystemTypes.EAnalogInputChannels.ExternalExtensionPosition2))
+        Return CInt(_extensionsAndPressures.ExtensionOrPressure(SystemTypes.EAnalogInputChannels.Jib))
     End Function
 
     Public Function GetExtensionLength() As Integer

@@ -21,6 +21,7 @@ Partial Public Class MachineModelFactory
     Private _systemState As SurrogateSystemState
     Private _backwardsStability As SurrogateBackwardsStability
     Private _heights As Heights
+    Private _verticalExcavator As Arm.VerticalExcavator
     Private _tippingInterpolator As TippingInterpolator
     Private _machineLoadCoGCalculator As MachineLoadCoGCalculator
     Private _maxCapacity As MaxCapacity.MaxCapacity

@@ -1,7 +1,7 @@
 Imports TeldeVio.Protection.BackStability
 Imports TeldeVio.Protection.LiftPlan
 Imports TeldeVio.Protection.BoomMounting
-Imports Support.SharedSystemTypes
+Imports TeldeVio.SharedSystemTypes
 
 
 Namespace TeldeVio.Protection.MachineModel

@@ -24,7 +24,7 @@ Public Class SurrogateSystemState : Implements TeldeVio.Protection.SystemState.I
     ''' These public fields are the settable state that the interface properties below return. By
     ''' default the machine has Cwt20, an unlocked axle, and every flag false.
     ''' </summary>
-    Public Alt As SharedSystemTypes.ECwt = SharedSystemTypes.ECwt.Cwt20
+    Public Alt As SharedSystemTypes.ECwt = SharedSystemTypes.ECwt.WithCwt
     Public AltDipFitted As Boolean = False
     Public LockState As SharedSystemTypes.EnumAxleLockState = SharedSystemTypes.EnumAxleLockState.AllUnlocked
     Public InTandLift As Boolean = False

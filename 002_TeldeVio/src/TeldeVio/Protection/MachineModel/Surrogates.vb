@@ -285,9 +285,9 @@ Public Class SurrogateCounterWeight
     Public ReadOnly Property AltData() As SharedSystemTypes.ECwt Implements ICounterWeightRead.AltData
         Get
             If Cwt = SharedSystemTypes.ECwtState.Extended Then
-                Return SharedSystemTypes.ECwt.Out
+                Return SharedSystemTypes.ECwt.WithCwt
             End If
-            Return SharedSystemTypes.ECwt.Input
+            Return SharedSystemTypes.ECwt.NoCwt
         End Get
     End Property
 

@@ -1,4 +1,4 @@
-Imports TeldeVio.Protection.CoGs.IMachineLoadCoGCalculator
+Imports IRead = TeldeVio.Protection.CoGs.IMachineLoadCoGCalculator.IRead
 
 Namespace TeldeVio.Protection.MaxCapacity
 ''' <summary>

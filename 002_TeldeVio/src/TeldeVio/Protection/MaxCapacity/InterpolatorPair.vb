@@ -1,4 +1,4 @@
-Imports TeldeVio.Protection.CoGs.IMachineLoadCoGCalculator
+Imports IRead = TeldeVio.Protection.CoGs.IMachineLoadCoGCalculator.IRead
 Imports TeldeVio.Utilities
 Imports TeldeVio.DataFiles.Tipping
 Imports TeldeVio.DataFiles.Tipping.TippingTypes

@@ -1,4 +1,4 @@
-Imports Support.SharedSystemTypes
+Imports TeldeVio.SharedSystemTypes
 Imports TeldeVio.Protection.ZBoom
 Imports TeldeVio.Protection.CoGs
 
@@ -219,8 +219,8 @@ Public Class MaxCapacity
 
         ElseIf Not _systemState.IsRoad Then
 
-            If _systemState.IsBelveRo Then
-                _dutyPerCent = _dutiesAndCaps.DutyPercentRailBelveRo
+            If _systemState.IsLondonUnderground Then
+                _dutyPerCent = _dutiesAndCaps.DutyPercentRailLondonUnderground
                 ' BelveRo rail uses a single duty, so a pair of lookups is reduced to the
                 ' one-wheel result.
                 If _tipType = 12 Then
@@ -258,7 +258,7 @@ Public Class MaxCapacity
             _tipType = TypesAndConstants.Tt1W
         ElseIf _pLtd2W = 1 Then
             ' Road and BelveRo keep their duty when only the two-wheel lookup was limited.
-            If Not _systemState.IsRoad And Not _systemState.IsBelveRo Then
+            If Not _systemState.IsRoad And Not _systemState.IsLondonUnderground Then
                 _dutyPerCent = _dutiesAndCaps.DutyPercentRailLockedAxleOneWheelTip
                 _tipType = TypesAndConstants.Tt1W
             End If
@@ -412,7 +412,7 @@ Public Class MaxCapacity
             ' least 500. Example: selected 1200 and rated 900 give a margin of 300, raised to 500,
             ' so rated becomes 700.
             Dim marg_500kgs As Double = _selectedMaxCapacity - _ratedCapacity
-            If Not _systemState.IsRoad And _pLtd1W = 0 And Not _systemState.IsBelveRo And Not _systemState.StabiliserDuty Then
+            If Not _systemState.IsRoad And _pLtd1W = 0 And Not _systemState.IsLondonUnderground And Not _systemState.StabiliserDuty Then
                 If marg_500kgs < 500 Then
                     marg_500kgs = 500
                     _margApplied = 1

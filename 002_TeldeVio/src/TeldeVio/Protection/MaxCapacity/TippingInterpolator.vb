@@ -1,5 +1,5 @@
 Imports TeldeVio.Utilities
-Imports Support.SharedSystemTypes
+Imports TeldeVio.SharedSystemTypes
 Imports TeldeVio.DataFiles.Tipping
 Imports TeldeVio.Protection.CoGs
 

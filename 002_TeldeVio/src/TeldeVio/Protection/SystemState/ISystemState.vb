@@ -1,4 +1,4 @@
-Imports Support.SharedSystemTypes.EnumAxleLockState
+Imports TeldeVio.SharedSystemTypes.EnumAxleLockState
 
 Namespace TeldeVio.Protection.SystemState
 Public Interface ISystemState

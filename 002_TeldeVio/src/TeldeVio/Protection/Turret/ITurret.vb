@@ -1,6 +1,6 @@
 Imports TeldeVio.Protection.SystemTypes
 Imports TeldeVio.Utilities
-Imports Support.SharedSystemTypes.TurretSensorMount
+Imports TeldeVio.SharedSystemTypes.TurretSensorMount
 
 Namespace TeldeVio.Protection.Turret
 ''' <summary>

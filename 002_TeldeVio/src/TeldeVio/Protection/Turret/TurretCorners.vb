@@ -27,15 +27,15 @@ Namespace TeldeVio.Protection.Turret
             ' Abs fixes the signs whatever the configuration holds: left is -Z, right +Z, front +X
             ' and rear -X. The outline is fixed here, so later turret data changes are not picked
             ' up.
-            _corners(SystemTypes.ECorner.FrontLeft) = New Utilities.HorizontalPoint(-Math.Abs(_turretDataAccess.TurretHeadz), Math.Abs(_turretDataAccess.TurretHeadx))
-            _corners(SystemTypes.ECorner.FrontRight) = New Utilities.HorizontalPoint(Math.Abs(_turretDataAccess.TurretHeadz), Math.Abs(_turretDataAccess.TurretHeadx))
-            _corners(SystemTypes.ECorner.Cwt) = New Utilities.HorizontalPoint(0, -Math.Abs(_turretDataAccess.TurretTailMax))
-            _corners(SystemTypes.ECorner.RearLeft) = New Utilities.HorizontalPoint(-Math.Abs(_turretDataAccess.TurretTailz), -Math.Abs(_turretDataAccess.TurretTailx))
-            _corners(SystemTypes.ECorner.RearRight) = New Utilities.HorizontalPoint(Math.Abs(_turretDataAccess.TurretTailz), -Math.Abs(_turretDataAccess.TurretTailx))
+            _corners(SystemTypes.ECorner.FrontLeft) = New Utilities.HorizontalPoint(-System.Math.Abs(_turretDataAccess.TurretHeadz), System.Math.Abs(_turretDataAccess.TurretHeadx))
+            _corners(SystemTypes.ECorner.FrontRight) = New Utilities.HorizontalPoint(System.Math.Abs(_turretDataAccess.TurretHeadz), System.Math.Abs(_turretDataAccess.TurretHeadx))
+            _corners(SystemTypes.ECorner.Cwt) = New Utilities.HorizontalPoint(0, -System.Math.Abs(_turretDataAccess.TurretTailMax))
+            _corners(SystemTypes.ECorner.RearLeft) = New Utilities.HorizontalPoint(-System.Math.Abs(_turretDataAccess.TurretTailz), -System.Math.Abs(_turretDataAccess.TurretTailx))
+            _corners(SystemTypes.ECorner.RearRight) = New Utilities.HorizontalPoint(System.Math.Abs(_turretDataAccess.TurretTailz), -System.Math.Abs(_turretDataAccess.TurretTailx))
 
             ' This is an offset added to the rear corners, not an absolute position; TurretTailMax
             ' 3 with extension 1 puts Cwt at (0, -4) before rotation.
-            _cwtExtension = New Utilities.HorizontalPoint(0, -Math.Abs(turretDataAccess.TurretTailMaxExtended))
+            _cwtExtension = New Utilities.HorizontalPoint(0, -System.Math.Abs(turretDataAccess.TurretTailMaxExtended))
 
         End Sub
 

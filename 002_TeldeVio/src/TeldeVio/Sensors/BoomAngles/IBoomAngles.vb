@@ -1,6 +1,6 @@
 Imports TeldeVio.DataFiles
 Imports TeldeVio.Protection.SystemTypes
-Imports Support.SharedSystemTypes
+Imports TeldeVio.SharedSystemTypes
 Namespace TeldeVio.Sensors.BoomAngles
 
     ''' <summary>
