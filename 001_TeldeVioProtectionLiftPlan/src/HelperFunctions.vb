@@ -63,7 +63,7 @@ Public Class HelperFunctions
 			End While
 		End If
 		' The answer must hold at both extreme pitches, so the smaller result wins.
-		Return Math.Min(heightLimit, heightLimit2)
+		Return System.Math.Min(heightLimit, heightLimit2)
 	End Function
 
 	Public Function GetMaxReachableRadiusAtMaxHeight(liftConditions As LiftConditions) As Double Implements IHelperFunctions.GetMaxReachableRadiusAtMaxHeight
@@ -83,7 +83,7 @@ Public Class HelperFunctions
 				radiusLimit2mm -= 100
 			End While
 		End If
-		Return Math.Min(radiusLimitmm, radiusLimit2mm)
+		Return System.Math.Min(radiusLimitmm, radiusLimit2mm)
 	End Function
 
 	Public Function IsHeightRadiusReachable(pradiusmm As Integer, pheightmm As Integer, heightRestriction As Integer?) As Boolean _
@@ -294,7 +294,7 @@ Public Class HelperFunctions
 		' ratio to 1, giving 90 degrees and a zero-width arc from 90 to 90.
 		Dim ratio As Double = wallDistance / maxRadius
 		ratio = If(ratio > 1, 1, ratio)
-		Return CInt(Math.Round(Math.Asin(ratio) * 57.29577951308232))
+		Return CInt(System.Math.Round(System.Math.Asin(ratio) * 57.29577951308232))
 	End Function
 
 	Public Function MaxArmRadiusOverHeight(liftConditions As LiftConditions) As Integer? _

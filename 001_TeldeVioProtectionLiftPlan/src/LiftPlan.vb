@@ -286,8 +286,8 @@ Partial Public Class LiftPlan
         return {
             "BP",
             "ALP1",
-            "ALP2",
-            " JIBLP",
+            "QH",
+            "JIBLP",
             "ALP2"
         }
         

@@ -320,8 +320,7 @@ Public Class ReportingStrings
 
     Public Function MinCapacityHeightLoad(ByVal liftConditions As LiftConditions,
                                           ByVal dataFoundAtLowestCapacity As DataAtLowestCapacity) As String
-        ' Capacity is divided by 1000 and shown in tonnes. Load values are printed unconverted
-        ' with a "t" suffix.
+        ' Capacity and loads are held in kg and shown in tonnes.
         Return _termstr + _termstr +
                " Rated Min. Capacity " & Format(dataFoundAtLowestCapacity.Capacity / 1000, "0.00 t") & _termstr +
                "  (at slew " & Format(dataFoundAtLowestCapacity.Slew, "0°") & ", height " &
@@ -329,9 +328,9 @@ Public Class ReportingStrings
                Format(dataFoundAtLowestCapacity.Radius / 1000, "0.00m") & ", stub " &
                Format(dataFoundAtLowestCapacity.Stub, "0") & "°)" & _termstr +
                _termstr +
-               " Load, wgt panel s/c  " & liftConditions.PickLoad & " t" & _termstr +
-               " Wgt of attachments   " & liftConditions.AttachLoad & " t" & _termstr +
-               " Total Load          " & liftConditions.TotalLoad & " t" & _termstr
+               " Load, wgt panel s/c  " & liftConditions.PickLoad / 1000 & " t" & _termstr +
+               " Wgt of attachments   " & liftConditions.AttachLoad / 1000 & " t" & _termstr +
+               " Total Load          " & liftConditions.TotalLoad / 1000 & " t" & _termstr
     End Function
 
     Public Function FormatBackStabWarning(ByVal backStabArc As SlewArcStruct, ByVal radius As Double, ByVal hookHeight As Double) As String
