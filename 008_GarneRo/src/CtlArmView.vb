@@ -84,7 +84,7 @@ Public Class CtlArmView
     ''' 31000/486≈63.8, giving 105.
     ''' </summary>
     Private Function GetScale(ByVal sender As Object) As Double
-        Return Math.Max(_armPlotResult.HighestTarget / DirectCast(sender, CtlArmView).Height, (_armPlotResult.EndArmToSlewCentreAhead + DistanceBehindStubPin) / DirectCast(sender, CtlArmView).Width) * 1.05
+        Return System.Math.Max(_armPlotResult.HighestTarget / DirectCast(sender, CtlArmView).Height, (_armPlotResult.EndArmToSlewCentreAhead + DistanceBehindStubPin) / DirectCast(sender, CtlArmView).Width) * 1.05
     End Function
 
     Private Sub DrawFloor(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)

@@ -270,13 +270,13 @@ Partial Public Class CtlMainFormInput
         If radStandardDipper.Checked Then
             ' A pick point shows only when all bits of its flag are set in HookConfigOption. If
             ' neither dipper radio is checked, the three boxes keep their current visibility.
-            chkALP1.Visible = (_dataAccess.HookConfigOption And DataAccess.Data.EHOCBitMap.Alp1Standard) = DataAccess.Data.EHOCBitMap.Alp1Standard
-            chkQH.Visible = (_dataAccess.HookConfigOption And DataAccess.Data.EHOCBitMap.QHStandard) = DataAccess.Data.EHOCBitMap.QHStandard
-            chkALP2.Visible = (_dataAccess.HookConfigOption And DataAccess.Data.EHOCBitMap.Alp2Standard) = DataAccess.Data.EHOCBitMap.Alp2Standard
+            chkALP1.Visible = (_dataAccess.HookConfigOption And EnumHookConfigOption.Alp1) = EnumHookConfigOption.Alp1
+            chkQH.Visible = (_dataAccess.HookConfigOption And EnumHookConfigOption.Qh) = EnumHookConfigOption.Qh
+            chkALP2.Visible = (_dataAccess.HookConfigOption And EnumHookConfigOption.Alp2) = EnumHookConfigOption.Alp2
         ElseIf radAltDip.Checked Then
-            chkALP1.Visible = (_dataAccess.HookConfigOption And DataAccess.Data.EHOCBitMap.Alp1Alt) = DataAccess.Data.EHOCBitMap.Alp1Alt
-            chkQH.Visible = (_dataAccess.HookConfigOption And DataAccess.Data.EHOCBitMap.QhAlt) = DataAccess.Data.EHOCBitMap.QhAlt
-            chkALP2.Visible = (_dataAccess.HookConfigOption And DataAccess.Data.EHOCBitMap.Alp2Alt) = DataAccess.Data.EHOCBitMap.Alp2Alt
+            chkALP1.Visible = (_dataAccess.HookConfigOption And EnumHookConfigOption.AltDipperAlp1) = EnumHookConfigOption.AltDipperAlp1
+            chkQH.Visible = (_dataAccess.HookConfigOption And EnumHookConfigOption.AltDipperQh) = EnumHookConfigOption.AltDipperQh
+            chkALP2.Visible = (_dataAccess.HookConfigOption And EnumHookConfigOption.AltDipperAlp2) = EnumHookConfigOption.AltDipperAlp2
         End If
 
         If radAltDip.Checked Then pnlExt.Visible = False

@@ -22,6 +22,18 @@ Partial Public Class CtlMainFormInput
 
 #Region "Event response for Road rail, Cant, Grad"
 
+    Private Sub OnRoadUseCheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+        If btnRoadUse.Checked Then SetRoadRailOptions()
+    End Sub
+
+    Private Sub OnRailUseCheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+        If btnRailUse.Checked Then SetRoadRailOptions()
+    End Sub
+
+    Private Sub OnLulUseCheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+        If btnLULUse.Checked Then SetRoadRailOptions()
+    End Sub
+
 
 
     Private Sub MakeCantGradVisible()

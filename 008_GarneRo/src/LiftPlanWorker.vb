@@ -84,11 +84,8 @@ Public Class LiftPlanWorker
   End Sub
 
   Public Shared Function GetFolderPath() As String
-    ' CodeBase is a URI, so this yields a path such as "file:\C:\Apps".
-    Dim folderPath As String = IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase)
-    Dim indx As Integer = folderPath.IndexOf(":", StringComparison.InvariantCulture)
-    ' Mid is 1-based: with the colon at index 4, starting at 7 gives "C:\Apps".
-    If indx <> -1 Then folderPath = Mid(folderPath, indx + 3)
+    ' CodeBase is a URI such as "file:///C:/Apps/GarneRo.exe"; its local path gives "C:\Apps".
+    Dim folderPath As String = IO.Path.GetDirectoryName(New Uri(Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase).LocalPath)
     Return folderPath
   End Function
 

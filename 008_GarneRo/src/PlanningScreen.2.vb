@@ -81,9 +81,6 @@ Partial Public Class PlanningScreen
         ' and shutdown are safe to run.
         If _loaded Then
             Me.CenterToScreen()
-            ' The form stays disabled until PowerUpTimer_Tick has attached the worker handlers and
-            ' initialised the input control.
-            Me.Enabled = False
             InitialiseMachineImage()
             PowerUpTimer.Enabled = True
             If "10.9.0".Contains("d") Then
@@ -96,6 +93,15 @@ Partial Public Class PlanningScreen
             Application.Exit()
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' The form stays disabled until PowerUpTimer_Tick has attached the worker handlers and
+    ''' initialised the input control. It is disabled once shown, not in the designer or Load,
+    ''' because Mono does not enable again a form that was disabled before it was first shown.
+    ''' </summary>
+    Private Sub PlanningScreen_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        If PowerUpTimer.Enabled Then Me.Enabled = False
     End Sub
 
     Private Sub PowerUpTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PowerUpTimer.Tick

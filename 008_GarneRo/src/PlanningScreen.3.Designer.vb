@@ -1491,7 +1491,6 @@ Partial Class PlanningScreen
         Me.Controls.Add(Me.pictracksout)
         Me.Controls.Add(Me.picStabiliserYellow)
         Me.Controls.Add(Me.picResult)
-        Me.Enabled = False
         Me.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)

@@ -4,15 +4,11 @@ Imports TeldeVio.Protection.LiftPlan
 Partial Public Class PlanningScreen
     Inherits System.Windows.Forms.Form
 
-    Private delegate Sub DisplayLiftResultDelegate(ByVal liftResult As LiftPlanTypes.LiftResult)
-    Private delegate Sub DisplayMaxRadiusHeightDelegate(ByVal maxHeightRadius As LiftPlanTypes.MaxHeightRadius)
-    Private delegate Sub ProgressDelegate(ByVal percentage As Integer)
-
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
         ' Only one viewer is started. Later clicks restore and focus the existing window instead.
         If _helpProcess Is Nothing Then
             Try
-                StartHelpProcessWindow(LiftPlanWorker.GetFolderPath & "NORVINIX Capacity Planner guide.pdf")
+                StartHelpProcessWindow(IO.Path.Combine(LiftPlanWorker.GetFolderPath, "NORVINIX Capacity Planner guide.pdf"))
             Catch
                 MsgBox("Could not find file: NORVINIX Capacity Planner guide")
             End Try
