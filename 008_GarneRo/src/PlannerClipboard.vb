@@ -32,10 +32,12 @@ Public Module PlannerClipboard
     End Try
   End Function
 
+  ''' <summary>
+  ''' The picture is left to the clipboard, which may read it after this returns.
+  ''' </summary>
   Public Sub CopyImage(ByVal form As Form)
-    Using image As New Bitmap(form.Width, form.Height)
-      form.DrawToBitmap(image, New Rectangle(0, 0, form.Width, form.Height))
-      Clipboard.SetImage(image)
-    End Using
+    Dim image As New Bitmap(form.Width, form.Height)
+    form.DrawToBitmap(image, New Rectangle(0, 0, form.Width, form.Height))
+    Clipboard.SetImage(image)
   End Sub
 End Module
