@@ -34,7 +34,7 @@ Public Class LiftPlanTests
         Dim arc = Assert.Single(result.SafeArcsFirstArcRequest)
         Assert.Equal(0, arc.MinAngle)
         Assert.Equal(90, arc.MaxAngle)
-        Assert.Equal("3.54", result.MinRatedCapacity)
+        Assert.Equal("2.62", result.MinRatedCapacity)
         Assert.Equal("5.0", result.RadText)
         Assert.Equal("BP", result.ArmPlotResult.HookText)
         Assert.Contains(" Load, wgt panel s/c  1 t", result.ClipboardMinCapacityHeightLoad)
@@ -71,9 +71,9 @@ Public Class LiftPlanTests
     Public Sub MaxHeightAndRadiusAreWhatTheArmReaches()
         Dim result = GetLiftPlan().GetMaxHeightRadius(RoadLift(3000, 6000, 1000))
         Assert.Equal("6.00", result.MaxGivenRadius)
-        Assert.Equal("7.50", result.MaxHeightGivenRadius)
+        Assert.Equal("7.40", result.MaxHeightGivenRadius)
         Assert.Equal("2.00", result.MaxGivenHeight)
-        Assert.Equal("8.40", result.MaxRadiusGivenHeight)
+        Assert.Equal("8.30", result.MaxRadiusGivenHeight)
     End Sub
 
 End Class

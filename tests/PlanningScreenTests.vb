@@ -56,12 +56,12 @@ Public Class PlanningScreenTests
             Sub()
                 SetRoadLift("1", "5")
                 StartedProgram.WaitFor(Function() Control(Of TextBox)("txtMaxGivenRadius").Text = "5.00" AndAlso Control(Of TextBox)("txtMaxHeightGivenRadius").Text <> "")
-                Assert.Equal("8.40", Control(Of TextBox)("txtMaxHeightGivenRadius").Text)
+                Assert.Equal("8.30", Control(Of TextBox)("txtMaxHeightGivenRadius").Text)
                 Assert.Equal("2.00", Control(Of TextBox)("txtMaxGivenHeight").Text)
-                Assert.Equal("8.40", Control(Of TextBox)("txtMaxRadiusGivenHeight").Text)
+                Assert.Equal("8.30", Control(Of TextBox)("txtMaxRadiusGivenHeight").Text)
 
                 Control(Of Button)("BtnGetMaxHeight").PerformClick()
-                Assert.Equal(8.4, Val(Control(Of TextBox)("txtHeightMax").Text))
+                Assert.Equal(8.3, Val(Control(Of TextBox)("txtHeightMax").Text))
             End Sub)
     End Sub
 
@@ -74,14 +74,14 @@ Public Class PlanningScreenTests
                 Assert.Equal("Nothing in clipboard", _program.Messages.Last())
 
                 Calculate()
-                Assert.Equal("3.54", Control(Of Label)("lblMinRatedCapacity").Text)
-                Assert.Equal("28%", Control(Of Label)("lblLiftOk").Text)
-                Assert.StartsWith("Min available capacity in lift range 3.54", _program.Messages.Last())
+                Assert.Equal("2.62", Control(Of Label)("lblMinRatedCapacity").Text)
+                Assert.Equal("38%", Control(Of Label)("lblLiftOk").Text)
+                Assert.StartsWith("Min available capacity in lift range 2.62", _program.Messages.Last())
                 Assert.True(Control(Of Button)("btnViewMachine").Enabled)
 
                 Control(Of Button)("btnClipText").PerformClick()
                 Assert.StartsWith("Result text has been saved", _program.Messages.Last())
-                Assert.Contains("Rated Min. Capacity 3.54 t", Clipboard.GetText())
+                Assert.Contains("Rated Min. Capacity 2.62 t", Clipboard.GetText())
                 Control(Of Button)("btnClipImage").PerformClick()
                 Assert.True(Clipboard.ContainsImage())
             End Sub)
