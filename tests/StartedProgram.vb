@@ -9,7 +9,6 @@ Imports GarneRo
 ''' (Ok or Yes); a passcode prompt gets the passcode. Tests run their steps on that thread with Run.
 ''' </summary>
 Public Class StartedProgram
-    Implements IDisposable
 
     Public Const Passcode As String = "170349"
     Public ReadOnly Messages As New List(Of String)
@@ -77,8 +76,5 @@ Public Class StartedProgram
     Public Shared Function OpenForm(Of T As Form)() As T
         Return Application.OpenForms.OfType(Of T)().FirstOrDefault()
     End Function
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-    End Sub
 
 End Class
