@@ -88,6 +88,23 @@ Public Class PlanningScreenTests
     End Sub
 
     <Fact>
+    Public Sub HeightRestrictionLimitsTheMaxBoxesAndCalculates()
+        _program.Run(
+            Sub()
+                SetRoadLift("1", "5")
+                Control(Of CheckBox)("chkHeightRestrict").Checked = True
+                Control(Of TextBox)("txtHeightRestriction").Text = "6"
+                StartedProgram.WaitFor(Function() Control(Of TextBox)("txtMaxHeightGivenRadius").Text = "2.80")
+                Assert.Equal("8.30", Control(Of TextBox)("txtMaxRadiusGivenHeight").Text)
+
+                Calculate()
+                Assert.Equal("4.61", Control(Of Label)("lblMinRatedCapacity").Text)
+                Assert.Equal("22%", Control(Of Label)("lblLiftOk").Text)
+                Control(Of CheckBox)("chkHeightRestrict").Checked = False
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub OutOfReachShowsItsReason()
         _program.Run(
             Sub()

@@ -71,7 +71,7 @@ Partial Public Class CtlMainFormInput
     Private Sub GetRestrictions(ByRef liftConditions As LiftPlanTypes.LiftConditions)
         ' An unchecked height restriction gives an empty Integer? rather than zero, so "no limit"
         ' stays apart from a limit of 0. For example, a checked box with "12.5" gives 12500.
-        liftConditions.HeightRestriction = If(chkHeightRestrict.Checked, Val(Me.txtHeightRestriction.Text) * 1000, New Integer?)
+        liftConditions.HeightRestriction = If(chkHeightRestrict.Checked, CInt(Val(Me.txtHeightRestriction.Text) * 1000), New Integer?)
         liftConditions.WallLeftChecked = chkWalLleft.Checked
         liftConditions.WallRightChecked = chkWallRight.Checked
         liftConditions.LeftDistanceToHook = chkLeftDistanceToHook.Checked
