@@ -14,6 +14,7 @@ Public Class LiftPlanWorker
   Public Event LiftResult(ByVal liftResult As LiftPlanTypes.LiftResult)
   Public Event MaxHeightRadius(ByVal maxHeightRadius As LiftPlanTypes.MaxHeightRadius)
   Private ReadOnly _lock As Object
+  Private ReadOnly _calculationLock As New Object
   Private _calculateThread As Thread
   Private _liftConditions As LiftPlanTypes.LiftConditions
   Private _liftPlanFactory As LiftPlanFactory = Nothing
@@ -32,8 +33,11 @@ Public Class LiftPlanWorker
   End Sub
 
   Private Sub CalculateLiftPlan()
-    Dim result = _liftPlanFactory.GetLiftPlan.FindLifts(_liftConditions)
-    RaiseEvent LiftResult(result)
+    Dim liftConditions = _liftConditions
+    SyncLock _calculationLock
+      Dim result = _liftPlanFactory.GetLiftPlan.FindLifts(liftConditions)
+      RaiseEvent LiftResult(result)
+    End SyncLock
   End Sub
 
   Public Sub GetMaxHeightRadius(ByVal liftConditions As LiftPlanTypes.LiftConditions)
@@ -41,13 +45,16 @@ Public Class LiftPlanWorker
   End Sub
 
   Private Sub CalculateMaxHeightRadius()
-    Dim result = _liftPlanFactory.GetLiftPlan.GetMaxHeightRadius(_liftConditions)
-    RaiseEvent MaxHeightRadius(result)
+    Dim liftConditions = _liftConditions
+    SyncLock _calculationLock
+      Dim result = _liftPlanFactory.GetLiftPlan.GetMaxHeightRadius(liftConditions)
+      RaiseEvent MaxHeightRadius(result)
+    End SyncLock
   End Sub
 
   ''' <summary>
-  ''' Each call starts a new thread without stopping or waiting for an earlier one; _calculateThread
-  ''' refers only to the latest.
+  ''' Each call starts a new thread without stopping an earlier one; the threads share one lift plan,
+  ''' so each waits on _calculationLock until the one before has finished. _calculateThread refers only to the latest.
   ''' </summary>
   Private Sub CreateAndStartThread(ByVal liftConditions As LiftPlanTypes.LiftConditions, ByVal threadDelegate As ThreadStart)
     SyncLock _lock
