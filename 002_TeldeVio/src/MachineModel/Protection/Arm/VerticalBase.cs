@@ -36,6 +36,8 @@ namespace MachineModel.Protection.Arm
 
         private double _endArmToSlewCentreCurrent;
 
+        private VerticalPoint _previousEndPin = new VerticalPoint(0, 0);
+
         protected VerticalPoint HookPointToSlewCentre = new VerticalPoint(0, 0);
         protected VerticalPoint HookPointToStubPin = new VerticalPoint(0, 0);
 
@@ -323,9 +325,11 @@ namespace MachineModel.Protection.Arm
         private void DetermineArmStopped()
         {
             TestArmStopped = Math.Abs(CurrentBoomList[CurrentBoomList.Count - 1].EndPin.X -
-                                      CurrentBoomList[CurrentBoomList.Count - 1].EndPin.X) < 10 &&
+                                      _previousEndPin.X) < 10 &&
                              Math.Abs(CurrentBoomList[CurrentBoomList.Count - 1].EndPin.Y -
-                                      CurrentBoomList[CurrentBoomList.Count - 1].EndPin.Y) < 10;
+                                      _previousEndPin.Y) < 10;
+            _previousEndPin = new VerticalPoint(CurrentBoomList[CurrentBoomList.Count - 1].EndPin.X,
+                                                CurrentBoomList[CurrentBoomList.Count - 1].EndPin.Y);
         }
 
         private void CalculateIncludedBoomAngles()

@@ -80,8 +80,11 @@ Partial Public MustInherit Class VerticalBase
         HookPointToSlewCentre = HookPointToStubPin + StubBoomPin
     End Sub
 
+    Private _previousEndPin As New Support.VerticalPoint(0, 0)
+
     Private Sub DetermineArmStopped()
-        _armStopped = Math.Abs(CurrentBoomList(CurrentBoomList.Count - 1).EndPin.X - CurrentBoomList(CurrentBoomList.Count - 1).EndPin.X) < 10 And Math.Abs(CurrentBoomList(CurrentBoomList.Count - 1).EndPin.Y - CurrentBoomList(CurrentBoomList.Count - 1).EndPin.Y) < 10
+        _armStopped = Math.Abs(CurrentBoomList(CurrentBoomList.Count - 1).EndPin.X - _previousEndPin.X) < 10 And Math.Abs(CurrentBoomList(CurrentBoomList.Count - 1).EndPin.Y - _previousEndPin.Y) < 10
+        _previousEndPin = CurrentBoomList(CurrentBoomList.Count - 1).EndPin
     End Sub
 
     Private Sub CalculateIncludedBoomAngles()
