@@ -79,7 +79,7 @@ Public Class HelperFunctions
 		End While
 		If minMaxTurretPitches.Count > 1 Then
 			SetSensors(minMaxTurretPitches.Values(1))
-			While Not IsHeightRadiusReachable(radiusLimit2mm, liftConditions.HeightMin, liftConditions.HeightRestriction) And radiusLimit2mm > 0
+			While Not IsHeightRadiusReachable(radiusLimit2mm, liftConditions.HeightMax, liftConditions.HeightRestriction) And radiusLimit2mm > 0
 				radiusLimit2mm -= 100
 			End While
 		End If
