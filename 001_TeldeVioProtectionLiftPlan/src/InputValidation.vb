@@ -197,7 +197,7 @@ Public Class InputValidation
             If(CheckCannotReachMinHeight(liftConditions, msg, minMaxPitches), New LiftPlanTypes.InReachResult(False, False), reachResult)
 
         reachResult =
-            If(CheckDipperEndBelowFloor(liftConditions, msg, minMaxPitches.Values(0)), New LiftPlanTypes.InReachResult(True, False), reachResult)
+            If(CheckDipperEndBelowFloor(liftConditions, msg, minMaxPitches.Values(0)), New LiftPlanTypes.InReachResult(False, False), reachResult)
 
         Return reachResult
     End Function

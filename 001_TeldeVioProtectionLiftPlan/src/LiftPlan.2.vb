@@ -2,8 +2,8 @@ Partial Public Class LiftPlan
 
     ''' <summary>
     ''' Runs the reach, wall and distance-to-hook checks and leaves their outcome in the result:
-    ''' InReachResult, a short ErrorReason and the full ErrorText. A warning, such as the dipper end
-    ''' below the floor, keeps InReach and comes back as ErrorText only.
+    ''' InReachResult, a short ErrorReason and the full ErrorText. A dipper end below the floor
+    ''' counts as out of reach.
     ''' </summary>
     Private Function ValidInput() As Boolean
         Dim msg As String = String.Empty
