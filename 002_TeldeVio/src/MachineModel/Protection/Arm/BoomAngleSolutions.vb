@@ -178,8 +178,8 @@ Namespace MachineModel.Protection.Arm
                 l3 = Math.Sqrt(_armConfigurations.LiftPointAltDipperAlp2X * _armConfigurations.LiftPointAltDipperAlp2X + _armConfigurations.LiftPointAltDipperAlp2Y * _armConfigurations.LiftPointAltDipperAlp2Y)
                 alpToDipperAngle = Math.Atan2(_armConfigurations.LiftPointAltDipperAlp2Y, _armConfigurations.LiftPointAltDipperAlp2X) * 57.29577951308232
             Else
-                l3 = Math.Sqrt(_armConfigurations.AltDipJibLength ^ 2 + _armConfigurations.DipperOffsetStepY ^ 2)
-                alpToDipperAngle = Math.Atan2(_armConfigurations.DipperOffsetStepY, _armConfigurations.AltDipJibLength) * 57.29577951308232
+                l3 = Math.Sqrt(_armConfigurations.AltDipJibLength ^ 2 + _armConfigurations.AltDipJibOffsetStepY ^ 2)
+                alpToDipperAngle = Math.Atan2(-_armConfigurations.AltDipJibOffsetStepY, _armConfigurations.AltDipJibLength) * 57.29577951308232
             End If
         End Sub
 #End Region

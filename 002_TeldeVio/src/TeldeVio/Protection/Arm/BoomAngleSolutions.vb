@@ -112,8 +112,8 @@ Namespace TeldeVio.Protection.Arm
                 alpToDipperAngle = System.Math.Atan2(_armConfigurations.LiftPointAltDipperAlp2Y, _armConfigurations.LiftPointAltDipperAlp2X) * SharedSystemTypes.Radtodeg
             Else
                 ' The alternative dipper uses no extension here.
-                l3 = System.Math.Sqrt(_armConfigurations.AltDipJibLength ^ 2 + _armConfigurations.DipperOffsetStepY ^ 2)
-                alpToDipperAngle = System.Math.Atan2(_armConfigurations.DipperOffsetStepY, _armConfigurations.AltDipJibLength) * SharedSystemTypes.Radtodeg
+                l3 = System.Math.Sqrt(_armConfigurations.AltDipJibLength ^ 2 + _armConfigurations.AltDipJibOffsetStepY ^ 2)
+                alpToDipperAngle = System.Math.Atan2(-_armConfigurations.AltDipJibOffsetStepY, _armConfigurations.AltDipJibLength) * SharedSystemTypes.Radtodeg
             End If
         End Sub
 
