@@ -81,7 +81,9 @@ Namespace MachineModel.Protection.LiftRam
         Public ReadOnly Property LoadLimit As Double Implements Interfaces.Protection.LiftRam.ILiftRam.IRead.LoadLimit
             Get
                 ' Worked out on every read from the current Ramact and arm moment. Unlike
-                ' HydLoadMax, it has no duty percentage factor.
+                ' HydLoadMax, it has no duty percentage factor. With the hook at or behind the stub
+                ' pin it reports HydLoadMax instead.
+                If Me.Arm.HookToStubPin.X <= 0 Then Return _hydLoadMax
                 Return (DataAccess.HydraulicLiftRamPressureLimit * Ramact * (DataAccess.HydraulicLiftRamEfficiencyLimit / 100) - _armMoment) / Me.Arm.HookToStubPin.X
             End Get
         End Property
