@@ -164,7 +164,7 @@ Public Class MaxCapacity
         ' Only Capacity changes; the other fields of the stored result stay, until the next
         ' CalculateCurrent replaces the whole result.
         Dim result As IMaxCapacity.CapacityResult = _capacityResult
-        result.Capacity = 700.0
+        If result.Capacity > 700.0 Then result.Capacity = 700.0
         _capacityResult = result
     End Sub
 
