@@ -123,6 +123,7 @@ Namespace MachineModel.Utilities
         Private Sub Initialise()
 
             For i = 0 To _hiLoKeys.Length - 1
+                If _hiLoKeys(i) Is Nothing Then ReDim _hiLoKeys(i)(0 To 1)
                 _hiLoKeys(i)(0) = 0
                 _hiLoKeys(i)(1) = 0
             Next
@@ -291,7 +292,7 @@ Namespace MachineModel.Utilities
 
             For j = dimension To 0 Step -1
 
-                _calibrationValues(j)(_leg(dimension)) = InterpolateBetween(
+                _calibrationValues(j)(_leg(j)) = InterpolateBetween(
                 value,
                 _calibrationValues(dimension + 1)(0),
                 _calibrationValues(dimension + 1)(1),
