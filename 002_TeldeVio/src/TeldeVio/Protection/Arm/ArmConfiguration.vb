@@ -441,9 +441,9 @@ Public Class AngleBackStability
             stability = dataAccess.Limit2
         ElseIf fCant >= 0 Then
             stability = dataAccess.Limit3
-        ElseIf fCant > -dataAccess.DownCant1 Then
+        ElseIf fCant >= -dataAccess.DownCant1 Then
             stability = dataAccess.Limit4
-        ElseIf fCant > -dataAccess.DownCant2 Then
+        ElseIf fCant >= -dataAccess.DownCant2 Then
             stability = dataAccess.Limit5
         Else
             stability = dataAccess.Limit6
