@@ -56,7 +56,7 @@ Public Class SurrogateBackwardsStability : Implements TeldeVio.Protection.BackSt
 
             result.IsUnstable = True
 
-            If _boomAngle.FilteredCalibratedAngle(EBooms.fore) < _backStabilities.ForeMLimit(_counterWeight.CwtState, _systemState.AxleLockState) Then
+            If _boomAngle.FilteredCalibratedAngle(EBooms.fore) < _backStabilities.ForeMLimit(_counterWeight.CwtState, axleLocked) Then
                 ' The fore M-limit is flagged only while the filtered calibrated fore boom angle
                 ' is below the limit for this counterweight state.
                 result.ForeBoomMLimit = EBoomMLimit.Fore
