@@ -286,7 +286,7 @@ Public Module Math
         ' B wraps through zero. With B 300 to 60, A 330 to 30 passes the first test and A 10 to 50
         ' passes the last.
         Return (cwa < ccwa And cwa <= cwb And ccwa >= ccwb) Or _
-                (ccwa > cwa And ccwa >= ccwb And cwa <= cwb) Or _
+                (cwa > ccwa And ccwa >= ccwb) Or _
                 (cwa > ccwa And ccwa < cwb And cwa <= cwb)
     End Function
 
