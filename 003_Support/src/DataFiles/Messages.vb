@@ -207,7 +207,7 @@ Public Class Messages
     Public ReadOnly dsbtnAngleInputs As String = "Angle Inputs"
     Public ReadOnly dsbtnBuildInfo As String = "Build Info"
     Public ReadOnly dsBtnShowIssues As String = "Show Issues"
-    Public ReadOnly dsBtnDateTime As String = "Data/Time"
+    Public ReadOnly dsBtnDateTime As String = "Date/Time"
     Public ReadOnly dsBtnOffloadLog As String = "Offload Log"
     Public ReadOnly dsBtnSlewView As String = "Slew View"
 
@@ -542,7 +542,7 @@ Public Class Messages
     Public ReadOnly dsE34 As String = "E34 RS 20mA press sensor over 20mA!"
     Public ReadOnly dsE35 As String = "E35 RS press sensor below 4mA!"
     Public ReadOnly dsE36 As String = "E36 RS press sensor 0!"
-    Public ReadOnly dsE37 As String = "E37 RS dual press sensor 1023!"
+    Public ReadOnly dsE37 As String = "E37 RS press sensor 1023!"
     Public ReadOnly dsE38 As String = "E38 FS dual pressure over 20mA!"
     Public ReadOnly dsE39 As String = "E39 FS dual press sensor below 4mA!"
     Public ReadOnly dsE40 As String = "E40 FS dual press sensor 1023!"
