@@ -81,6 +81,7 @@ Public NotInheritable Class GenericObserved
         _stopwatch.Reset()
         While _runThread
             _requestRun.WaitOne()
+            If Not _runThread Then Exit While
             _stopwatch.Reset()
             _stopwatch.Start()
 
@@ -118,6 +119,7 @@ Public NotInheritable Class GenericObserved
                 ' Waits up to 2000 ms for the current action to return before aborting.
                 _processThread.Join(2000)
                 _processThread.Abort()
+                _requestRun.Close()
             End If
             _processThread = Nothing
             _requestRun = Nothing
