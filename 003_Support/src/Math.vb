@@ -80,7 +80,7 @@ Public Module Math
                 Return "1:" & Format(gradRatio, "##0") 'the first deniominator for the ratio is 1 - it doesn't go down
             End If
         Else
-            Return If(gradAngle < 0, "-", "") & "1:" & Format(System.Math.Tan(System.Math.Abs(gradAngle) / (180.0 / System.Math.PI)) * 100, "0")
+            Return If(gradAngle < 0, "-", "") & Format(System.Math.Tan(System.Math.Abs(gradAngle) / (180.0 / System.Math.PI)) * 100, "0")
         End If
     End Function
 
@@ -156,7 +156,7 @@ Public Module Math
             ' and the clockwise point of arc b needs to be between the cw point of A and the ccw point of A
             Return cwa >= ccwa And ccwa >= ccwb And cwa <= cwb
         Else
-            Return (cwa < ccwa And cwa <= cwb And ccwa >= ccwb) Or (ccwa > cwa And ccwa >= ccwb And cwa <= cwb) Or (cwa > ccwa And ccwa < cwb And cwa <= cwb)
+            Return (cwa < ccwa And cwa <= cwb And ccwa >= ccwb) Or (cwa > ccwa And ccwa >= ccwb) Or (cwa > ccwa And ccwa < cwb And cwa <= cwb)
         End If
     End Function
 

@@ -193,11 +193,11 @@ Public Module Math
         Else
             Dim absTanVal As Double
             ' Dividing by Radtodeg converts to radians. The figure shown is 100 times the tangent,
-            ' so 1 degree gives "1:2".
+            ' so 1 degree gives "2".
             absTanVal = System.Math.Abs(gradAngle) / Radtodeg
             absTanVal = System.Math.Tan(absTanVal)
             absTanVal *= 100
-            levelText = If(gradAngle < 0, "-", "") & "1:" & Format(absTanVal, "0")
+            levelText = If(gradAngle < 0, "-", "") & Format(absTanVal, "0")
         End If
 
         Return levelText
