@@ -67,6 +67,8 @@ Public MustInherit Class PlannerFileLoaderBase
         Dim deserialiser = New GenericDeserialiser(Of RciBackStabilities)
         Using reader = New StreamReader(GetDataPath(EFileTypes.eBackStability), True)
             _checkSums(EFileTypes.eBackStability) = deserialiser.Deserialise(reader)
+            reader.BaseStream.Position = 0
+            reader.DiscardBufferedData()
             SerializeDeserialize.DeserializeFromStream(RciBackStabilities, reader)
         End Using
     End Sub
