@@ -147,17 +147,17 @@ Public Module SerializeDeserialize
 
     Public Function GetFieldInfo(ByVal type As Type, ByVal member As Reflection.MemberInfo) As Reflection.FieldInfo
         Return type.GetField(member.Name,
-                             Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public)
+                             Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static)
     End Function
 
     Private Function GetValidNameValuePair(ByVal line As String) As String()
         ' InStr is 1-based, so commentPos is one past the apostrophe's 0-based index. Example "7
         ' '*** Grad x": commentPos is 3, the name starts at index 7 and the next space is at
         ' position 12, so the length is 12-3-5=4 and the pair is {"grad","7"}.
-        Dim commentPos As Integer = InStr(line, "'")       ' signals comment
+        Dim commentPos As Integer = InStr(line, "'***")       ' signals comment
         ' A pair needs an apostrophe after the first column followed by "***". Lines starting with
-        ' an apostrophe are headers or comments and give Nothing. The first apostrophe ends the
-        ' value, so a value holding one is cut short.
+        ' an apostrophe are headers or comments and give Nothing. The first "'***" marker ends the
+        ' value, so a value may hold a plain apostrophe.
         If commentPos > 1 AndAlso line.Substring(commentPos).Substring(0, 3) = "***" Then
             ' The name must be followed by a space. GetLineResult always provides one by padding
             ' the name and adding a space.
