@@ -93,7 +93,7 @@ Public Class CalibrationRecordDecoder
             TippingCalibration.Date = _lineItemsArr(_lineItemsArr.Length - 1)
 
         Catch ex As Exception
-            Throw New ICalibrationRecordDecoder.BadRecord("File corrupt: " & ex.InnerException.Message)
+            Throw New ICalibrationRecordDecoder.BadRecord("File corrupt: " & If(ex.InnerException, ex).Message)
         End Try
     End Sub
 
