@@ -37,28 +37,28 @@ Namespace TeldeVio.DataFiles
 
 
             Dim sFileNameImage = ReadAllText(GetFilePath())
-            Dim sr As StreamReader = New StreamReader(sFileNameImage)
-            Dim strFileHeader = Getstr(sr)
-            Dim strFormatVersion As String
-            If IsNumeric(strFileHeader) Then
-                ' Normalising to one decimal lets headers such as "1" or "1.00" both compare equal
-                ' to "1.0".
-                strFormatVersion = Format(CType(strFileHeader, Double), "0.0")
-            Else
-                Throw New DataFileLoadException("checksums.dat blank")
-            End If
-            If strFormatVersion <> "1.0" Then
-                Throw New DataFileLoadException("Requires checksums.dat format 1.0, found=" + strFormatVersion)
-            End If
-            ' Three lines between the header and the checksums are skipped unread.
-            Getstr(sr)
-            Getstr(sr)
-            Getstr(sr)
-            ' One hex value per file type, read in enum order.
-            For iFile = EFileTypes.EMachineDataPlanner To EFileTypes.ERciBackStabilities
-                Checksums(iFile) = Gethex(sr)
-            Next
-            sr.Close()
+            Using sr As StreamReader = New StreamReader(sFileNameImage)
+                Dim strFileHeader = Getstr(sr)
+                Dim strFormatVersion As String
+                If IsNumeric(strFileHeader) Then
+                    ' Normalising to one decimal lets headers such as "1" or "1.00" both compare equal
+                    ' to "1.0".
+                    strFormatVersion = Format(CType(strFileHeader, Double), "0.0")
+                Else
+                    Throw New DataFileLoadException("checksums.dat blank")
+                End If
+                If strFormatVersion <> "1.0" Then
+                    Throw New DataFileLoadException("Requires checksums.dat format 1.0, found=" + strFormatVersion)
+                End If
+                ' Three lines between the header and the checksums are skipped unread.
+                Getstr(sr)
+                Getstr(sr)
+                Getstr(sr)
+                ' One hex value per file type, read in enum order.
+                For iFile = EFileTypes.EMachineDataPlanner To EFileTypes.ERciBackStabilities
+                    Checksums(iFile) = Gethex(sr)
+                Next
+            End Using
             Return Checksums
 
         End Function
