@@ -153,7 +153,7 @@ Public Module SerializeDeserialize
 #Region "Deserialization"
 
     Public Function GetFieldInfo(ByVal type As Type, ByVal member As MemberInfo) As FieldInfo
-        Return type.GetField(member.Name, BindingFlags.Public Or BindingFlags.Instance)
+        Return type.GetField(member.Name, BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.Static)
     End Function
 
     ''' <summary>
