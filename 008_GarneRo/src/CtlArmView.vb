@@ -46,6 +46,22 @@ Public Class CtlArmView
 
     End Sub
 
+    Private Sub MeDisposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        _gridMinorPen.Dispose()
+        _gridMajorPen.Dispose()
+        _boomPen.Dispose()
+        _floorPen.Dispose()
+        DirectCast(_pinPen, IDisposable).Dispose()
+        DirectCast(_turretColour, IDisposable).Dispose()
+        DirectCast(_wheelPen, IDisposable).Dispose()
+        _redPen.Dispose()
+        _fnt12B.Dispose()
+        _magentaBrush.Dispose()
+        _darkOrangeBrush.Dispose()
+        _magentaPen.Dispose()
+        _darkOrangePen.Dispose()
+    End Sub
+
     Private Sub MePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.BufferedPaint
         ' Any exception ends the paint silently. Whatever was drawn before it stays on screen.
         Try
