@@ -314,9 +314,9 @@ Partial Public Class CtlMainFormInput
             lblLiftingOver.Text = "Lifting Full Circle"
         ElseIf chkDoBothEndsOfMachine.Checked Then
             SetOverBothEndOrSides()
-        ElseIf IsArcOverFrontWheels(txtSlewMinLeft.Text, txtSlewMaxRight.Text) Then
+        ElseIf IsArcOverFrontWheels(Val(txtSlewMinLeft.Text), Val(txtSlewMaxRight.Text)) Then
             SetOverFrontEnd()
-        ElseIf IsArcOverRearWheels(txtSlewMinLeft.Text, txtSlewMaxRight.Text) Then
+        ElseIf IsArcOverRearWheels(Val(txtSlewMinLeft.Text), Val(txtSlewMaxRight.Text)) Then
             SetOverRearEnd()
         Else
             lblLiftingOver.Text = "Lifting Over the Side"
@@ -324,7 +324,7 @@ Partial Public Class CtlMainFormInput
     End Sub
 
     Private Sub SetOverBothEndOrSides()
-        If IsArcOverFrontWheels(txtSlewMinLeft.Text, txtSlewMaxRight.Text) Or IsArcOverRearWheels(txtSlewMinLeft.Text, txtSlewMaxRight.Text) Then
+        If IsArcOverFrontWheels(Val(txtSlewMinLeft.Text), Val(txtSlewMaxRight.Text)) Or IsArcOverRearWheels(Val(txtSlewMinLeft.Text), Val(txtSlewMaxRight.Text)) Then
             lblLiftingOver.Text = "Lifting Both Ends"
         Else
             lblLiftingOver.Text = "Lifting Both Sides"
@@ -503,7 +503,7 @@ Partial Public Class CtlMainFormInput
     End Sub
 
     Private Sub chkDoBothEndsOfMachine_CheckedChanged(sender As Object, e As EventArgs) Handles chkDoBothEndsOfMachine.CheckedChanged
-        btnToggleSlewRange.Enabled = Not chkDoBothEndsOfMachine.Checked
+        btnToggleSlewRange.Enabled = Not chkDoBothEndsOfMachine.Checked AndAlso Not _isFullcircle
 
         SetLiftingOverLabel()
     End Sub
@@ -540,6 +540,7 @@ Partial Public Class CtlMainFormInput
             chkAxleLockFront.Enabled = True
             chkAxleLockFront.Checked = False
             chkAxleLockRear.Checked = False
+            chkAxleLockRear.Enabled = True
         ElseIf btnLULUse.Checked = True Then
             ' LUL does not touch the cant and gradient panels, so they stay as the previous mode
             ' left them.
@@ -551,6 +552,7 @@ Partial Public Class CtlMainFormInput
             chkAxleLockFront.Enabled = True
             chkAxleLockFront.Checked = False
             chkAxleLockRear.Checked = False
+            chkAxleLockRear.Enabled = True
         End If
         ' Legends and label are set after the check states above, so they read the final values.
         SetAxelLockLegends()
