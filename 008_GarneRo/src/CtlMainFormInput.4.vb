@@ -248,10 +248,10 @@ Partial Public Class CtlMainFormInput
     Private Sub CantGrad_TextChanged(sender As Object, e As EventArgs) Handles txtGrad.TextChanged, txtCant.TextChanged
 
         CType(sender, TextBox).Text = Format(Math.Abs(Val(CType(sender, TextBox).Text)), "0")
-        If CType(sender, TextBox).Name = "txtCant" AndAlso CInt(CType(sender, TextBox).Text) > 250 Then
+        If CType(sender, TextBox).Name = "txtCant" AndAlso Val(CType(sender, TextBox).Text) > 250 Then
             CType(sender, TextBox).Text = "250"
         End If
-        If CType(sender, TextBox).Name = "txtGrad" AndAlso CInt(CType(sender, TextBox).Text) > 99 Then
+        If CType(sender, TextBox).Name = "txtGrad" AndAlso Val(CType(sender, TextBox).Text) > 99 Then
             CType(sender, TextBox).Text = "99"
         End If
         RaiseCantGradEvent()
