@@ -105,7 +105,7 @@ Public Class CtlSafeArcs
       ' Every entry must have a value; converting an empty nullable throws.
       Dim arc = CType(sectArc, LiftPlan.LiftPlanTypes.SlewArcStruct)
       ' GDI+ measures angles clockwise from 3 o'clock, so subtracting 90 puts slew 0 at the top.
-      e.Graphics.FillPie(_arcFillOrange, _picBoxStab, arc.MinAngle - 90, arc.MaxAngle - arc.MinAngle)
+      e.Graphics.FillPie(_arcFillOrange, _picBoxStab, arc.MinAngle - 90, If(arc.MaxAngle < arc.MinAngle, arc.MaxAngle - arc.MinAngle + 360, arc.MaxAngle - arc.MinAngle))
     Next
   End Sub
 
