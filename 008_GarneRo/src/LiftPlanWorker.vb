@@ -16,7 +16,7 @@ Public Class LiftPlanWorker
   Private ReadOnly _lock As Object
   Private ReadOnly _calculationLock As New Object
   Private _calculateThread As Thread
-  Private _liftConditions As LiftPlanTypes.LiftConditions
+  <ThreadStatic()> Private Shared _liftConditions As LiftPlanTypes.LiftConditions
   Private _liftPlanFactory As LiftPlanFactory = Nothing
   Private _plannerDataAccess As PlannerDataAccess = Nothing
   Private _fileFunctions As PlannerFileLoader
@@ -58,8 +58,10 @@ Public Class LiftPlanWorker
   ''' </summary>
   Private Sub CreateAndStartThread(ByVal liftConditions As LiftPlanTypes.LiftConditions, ByVal threadDelegate As ThreadStart)
     SyncLock _lock
-      _liftConditions = liftConditions
-      _calculateThread = New Thread(threadDelegate)
+      _calculateThread = New Thread(Sub()
+                                      _liftConditions = liftConditions
+                                      threadDelegate()
+                                    End Sub)
       ' A background thread does not keep the process alive at exit.
       _calculateThread.IsBackground = True
       _calculateThread.Priority = ThreadPriority.BelowNormal
