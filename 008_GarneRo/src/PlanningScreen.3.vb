@@ -84,11 +84,12 @@ Partial Public Class PlanningScreen
             _helpProcess = New Process
             _helpProcess.StartInfo.FileName = helpFileName
             _helpProcess.StartInfo.WindowStyle = ProcessWindowStyle.Normal
+            _helpProcess.SynchronizingObject = Me
             ' Exited is only raised when EnableRaisingEvents is True. The handler clears
             ' _helpProcess so the next click starts a new viewer.
             _helpProcess.EnableRaisingEvents = True
             AddHandler _helpProcess.Exited, AddressOf HelpProcessExited
-            _helpProcess.Start()
+            If Not _helpProcess.Start() Then CloseHelpProcess()
         Catch ex As Exception
             MsgBox("Unable to open help file")
             ' Resets the field so a failed start leaves no process for later clicks to try to
