@@ -111,6 +111,15 @@ Public Class TandemLiftCalculator
 
         ' Clears the previous result so that a refused input leaves no old target behind.
         _targetloadforplanner = 0
+        txtTargetLoadLeftMC.Visible = False
+        txtTargetLoadRightMC.Visible = False
+        lblTargetLoadLeftMC.Visible = False
+        lblTargetLoadRightMC.Visible = False
+        txtTotalWeight.Visible = False
+        txtTotalWeight2.Visible = False
+        Target.Visible = False
+        Label10.Visible = False
+        btnClipImage.Enabled = False
 
         If (rdoEven.Checked = True) Then
 
@@ -152,8 +161,8 @@ Public Class TandemLiftCalculator
                 _calcdone = 0
                 Exit Sub
             Else
-                _evenload1 = txtWeightToBeLiftedLeftMc.Text
-                _evenload2 = txtWeightToBeLiftedRightMc.Text
+                _evenload1 = CDec(Val(txtWeightToBeLiftedLeftMc.Text))
+                _evenload2 = CDec(Val(txtWeightToBeLiftedRightMc.Text))
                 _totalload = (Math.Round(Val(txtWeightToBeLiftedLeftMc.Text) + Val(txtWeightToBeLiftedRightMc.Text), 2))
                 ' In this mode the 40 t limit applies to the sum of both machines' loads.
                 If (_totalload >= 40) Then
