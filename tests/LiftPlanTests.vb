@@ -65,6 +65,12 @@ Public Class LiftPlanTests
         Assert.False(result.InReachResult.InReach)
         Assert.Equal("Out Of Reach", result.ErrorReason)
         Assert.StartsWith("Radius 9.00m, Height 2.00m, out of reach.", result.ErrorText)
+
+        Dim belowFloor = RoadLift(3000, 5000, 1000)
+        belowFloor.HeightMin = -500
+        result = liftPlan.FindLifts(belowFloor)
+        Assert.False(result.InReachResult.InReach)
+        Assert.StartsWith("Dipper below floor by -0.50m", result.ErrorText)
     End Sub
 
     <Fact>
@@ -74,6 +80,15 @@ Public Class LiftPlanTests
         Assert.Equal("7.40", result.MaxHeightGivenRadius)
         Assert.Equal("2.00", result.MaxGivenHeight)
         Assert.Equal("8.30", result.MaxRadiusGivenHeight)
+
+        ' On rail with a gradient either way the turret pitch has two extremes; both are searched
+        ' at the maximum height.
+        Dim rail = RoadLift(3000, 6000, 1000)
+        rail.IsRoad = False
+        rail.GradDegrees = 3
+        rail.GradUdChecked = True
+        rail.HeightMax = 4000
+        Assert.Equal("7.90", GetLiftPlan().GetMaxHeightRadius(rail).MaxRadiusGivenHeight)
     End Sub
 
 End Class

@@ -1,7 +1,9 @@
 Imports System.IO
+Imports System.Threading
 Imports System.Windows.Forms
 Imports GarneRo
 Imports TeldeVio.DataFiles
+Imports TeldeVio.Protection.LiftPlan
 
 ''' <summary>
 ''' The jobs of the main window, on the shipped machine, through its own forms and controls.
@@ -200,8 +202,31 @@ Public Class PlanningScreenTests
                 Control(Of RadioButton)("btnRailUse").Checked = True
                 Assert.True(Control(Of Label)("lblRailGauge").Visible)
                 Assert.True(Control(Of UserControl)("CtlRailCant").Visible)
+                Assert.True(Control(Of CheckBox)("chkAxleLockRear").Enabled)
                 Control(Of RadioButton)("btnRoadUse").Checked = True
             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EachRequestIsWorkedOutWithItsOwnConditions()
+        Dim worker As New LiftPlanWorker()
+        Dim lift As LiftPlanTypes.LiftResult
+        Dim done As New CountdownEvent(2)
+        AddHandler worker.LiftResult, Sub(result)
+                                          lift = result
+                                          done.Signal()
+                                      End Sub
+        AddHandler worker.MaxHeightRadius, Sub(result) done.Signal()
+        Dim conditions As New LiftPlanTypes.LiftConditions With {
+            .IsRoad = True, .RadStandardDipperChecked = True, .BpChecked = True,
+            .RadiusMin = 3000, .RadiusMax = 5000, .HeightMax = 2000, .PickLoad = 1000, .TotalLoad = 1000,
+            .RequestedArcs = New List(Of LiftPlanTypes.SlewArcStruct) From {New LiftPlanTypes.SlewArcStruct(0, 90)}}
+        worker.FindLifts(conditions)
+        conditions.RadiusMax = 9000
+        worker.GetMaxHeightRadius(conditions)
+        Assert.True(done.Wait(60000))
+        Assert.True(lift.InReachResult.InReach)
+        Assert.Equal("5.0", lift.RadText)
     End Sub
 
     <Fact>
