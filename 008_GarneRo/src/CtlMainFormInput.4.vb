@@ -8,7 +8,7 @@ Partial Public Class CtlMainFormInput
 
     Public Delegate Sub FrontAxleLockEventEventHandler(ByVal locked As Boolean)
     Public Delegate Sub RearAxleLockEventEventHandler(ByVal locked As Boolean)
-    Public Delegate Sub RoadRailEventEventHandler(ByVal isRoad As Boolean)
+    Public Delegate Sub RoadRailEventEventHandler(ByVal isRail As Boolean)
     Public Enum Slope
         Up
         Down

@@ -373,9 +373,9 @@ Partial Public Class PlanningScreen
     ''' <summary>
     ''' Handles the event associated with a change between road or rail
     ''' </summary>
-    ''' <param name="isRoad">Road / rail state reported by the input control</param>
-    Private Sub RoadRailChange(ByVal isRoad As Boolean)
-        If isRoad Then
+    ''' <param name="isRail">Rail state reported by the input control</param>
+    Private Sub RoadRailChange(ByVal isRail As Boolean)
+        If isRail Then
             Me.picroad.Visible = False
             Me.picRailGauge.Visible = True
             lblRailGauge.Visible = True
