@@ -289,12 +289,12 @@ Public Class HelperFunctions
 	End Function
 
 	Private Function GetWallSlewAngleForWall(maxRadius As Integer, wallDistance As Double) As Integer
-		' The angle whose sine is wall distance over reach; 57.29577951308232 is 180/π. A
+		' The angle whose sine is wall distance over reach, in degrees. A
 		' distance of 2500 at radius 5000 gives 30 degrees. A wall beyond reach clamps the
 		' ratio to 1, giving 90 degrees and a zero-width arc from 90 to 90.
 		Dim ratio As Double = wallDistance / maxRadius
 		ratio = If(ratio > 1, 1, ratio)
-		Return CInt(System.Math.Round(System.Math.Asin(ratio) * 57.29577951308232))
+		Return CInt(System.Math.Round(System.Math.Asin(ratio) * SharedSystemTypes.Radtodeg))
 	End Function
 
 	Public Function MaxArmRadiusOverHeight(liftConditions As LiftConditions) As Integer? _

@@ -545,7 +545,7 @@ Partial Public Class LiftPlan
     Private Sub SetDistancesToLiftPoint(ByVal slew As Integer)
         ' The sine of slew in radians puts slews 0..180 on the right and 180..360 on the left. For
         ' example, X of 5000 at slew 90 gives 5000, and at slew 270 gives -5000.
-        Dim dist As Integer = Math.Round(_machineModel.HookToSlewCentre().X * Math.Sin(slew * 0.017453292519943295))
+        Dim dist As Integer = Math.Round(_machineModel.HookToSlewCentre().X * Math.Sin(slew * SharedSystemTypes.Degtorad))
         If dist >= 0 And dist > _liftResult.MaxRightDistanceToLiftPoint Then
             _liftResult.MaxRightDistanceToLiftPoint = dist
         End If
@@ -558,7 +558,7 @@ Partial Public Class LiftPlan
     End Sub
 
     Private Sub SetDistancesToEndArm(ByVal slew As Integer)
-        Dim dist As Integer = Math.Round(_machineModel.EndArmToSlewCentreCurrent() * Math.Sin(slew * 0.017453292519943295))
+        Dim dist As Integer = Math.Round(_machineModel.EndArmToSlewCentreCurrent() * Math.Sin(slew * SharedSystemTypes.Degtorad))
         If dist >= 0 And dist > _liftResult.MaxRightDistanceToEndArm Then
             _liftResult.MaxRightDistanceToEndArm = dist
         End If

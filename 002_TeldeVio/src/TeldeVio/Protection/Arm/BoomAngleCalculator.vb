@@ -162,9 +162,9 @@ Namespace TeldeVio.Protection.Arm
         End Function
 
         Private Function CalculateAngleS2S3(ByVal foreBoomAngle As Integer) As Boolean
-            ' s2 spans the stub-fore triangle; 0.0174532925 converts degrees to radians. Example:
+            ' s2 spans the stub-fore triangle. Example:
             ' both booms 1000 at 90 degrees gives s2 = 1414.
-            s22 = l12 + l22 - 2 * l1 * l2 * TrigCache.Cosine(foreBoomAngle * 0.017453292519943295)
+            s22 = l12 + l22 - 2 * l1 * l2 * TrigCache.Cosine(foreBoomAngle * SharedSystemTypes.Degtorad)
             If s22 < 0 Then
                 Return False
             End If

@@ -113,7 +113,7 @@ Public Class LiftRam
     ''' Roll is in degrees and converted to radians; the ram moment falls with the cosine of roll.
     ''' </summary>
     Private Function CalculateRamAct(ByVal perpLengthRamToStubPin As Double) As Double
-        Return _ramAreaFull * perpLengthRamToStubPin * TrigCache.Cosine(Turret.Roll * 0.017453292519943295) * 10.0 * 0.101968
+        Return _ramAreaFull * perpLengthRamToStubPin * TrigCache.Cosine(Turret.Roll * SharedSystemTypes.Degtorad) * 10.0 * 0.101968
         '** Converts kgf to tonnes per square cms.
     End Function
 

@@ -162,9 +162,8 @@ Public Class SurrogateTurret
     Public Sub Execute() Implements ITurret.Execute
         Dim cos, sin As Double
         Dim slewAngle As Double = _slewAngle.FilteredCalibratedAngle
-        ' Multiplying by pi/180 turns the slew angle from degrees into radians.
-        cos = TrigCache.Cosine(slewAngle * 0.017453292519943295)
-        sin = TrigCache.Sine(slewAngle * 0.017453292519943295)
+        cos = TrigCache.Cosine(slewAngle * SharedSystemTypes.Degtorad)
+        sin = TrigCache.Sine(slewAngle * SharedSystemTypes.Degtorad)
         ' _pitch and _roll are assigned nowhere else in this class. Pitch and Roll therefore keep
         ' their old values until Execute runs after cant, grad or slew change.
         Math.Imul(_pitch, _roll, cos, -sin, _gradAngle, _cantAngle)

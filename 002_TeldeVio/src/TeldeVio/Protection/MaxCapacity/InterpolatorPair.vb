@@ -141,11 +141,11 @@ Public Class InterpolatorPair : Implements TeldeVio.Utilities.IInterpolatorPair
                 tipLoad = _calculatedCoGs.CraneCog.Mass * radiusBC
             Else
                 ' Establish the vertical points to find the tipload line intersection, multiply by very large number to ensure we get to the boundary of the load chart
-                smallPoint = New VerticalPoint(radiusBC * TrigCache.Sine(low.Slew * 0.017453292519943295), radiusBC * TrigCache.Cosine(low.Slew * 0.017453292519943295))
-                largePoint = New VerticalPoint(radiusProduct * TrigCache.Sine(high.Slew * 0.017453292519943295), radiusProduct * TrigCache.Cosine(high.Slew * 0.017453292519943295))
+                smallPoint = New VerticalPoint(radiusBC * TrigCache.Sine(low.Slew * SharedSystemTypes.Degtorad), radiusBC * TrigCache.Cosine(low.Slew * SharedSystemTypes.Degtorad))
+                largePoint = New VerticalPoint(radiusProduct * TrigCache.Sine(high.Slew * SharedSystemTypes.Degtorad), radiusProduct * TrigCache.Cosine(high.Slew * SharedSystemTypes.Degtorad))
                 ' The last element of values is taken as the slew in degrees, so values must not
                 ' be empty.
-                infPoint = New VerticalPoint(infinity * TrigCache.Sine(values(values.Count - 1) * 0.017453292519943295), infinity * TrigCache.Cosine(values(values.Count - 1) * 0.017453292519943295))
+                infPoint = New VerticalPoint(infinity * TrigCache.Sine(values(values.Count - 1) * SharedSystemTypes.Degtorad), infinity * TrigCache.Cosine(values(values.Count - 1) * SharedSystemTypes.Degtorad))
                 ' Find the intersection and multiply the vector between the two points by the total mass to get the tiploaded capicty
 
                 intersection = Utilities.Math.LineLineIntersection(smallPoint, largePoint, New VerticalPoint(0.0, 0.0), infPoint)
