@@ -39,6 +39,13 @@ Public Class LiftPlanTests
         Assert.Equal("BP", result.ArmPlotResult.HookText)
         Assert.Contains(" Load, wgt panel s/c  1 t", result.ClipboardMinCapacityHeightLoad)
         Assert.Equal(100, progress.Last())
+
+        ' A one-degree arc is its own first and last angle.
+        Dim oneDegree = RoadLift(3000, 5000, 1000)
+        oneDegree.RequestedArcs = New List(Of LiftPlanTypes.SlewArcStruct) From {New LiftPlanTypes.SlewArcStruct(45, 45)}
+        result = liftPlan.FindLifts(oneDegree)
+        Assert.True(result.LiftOk)
+        Assert.Equal(45, Assert.Single(result.SafeArcsFirstArcRequest).MaxAngle)
     End Sub
 
     <Fact>

@@ -47,6 +47,18 @@ Public Class MachineModelTests
         ' Road duty is 71 %.
         Assert.Equal(tipLoad * 0.71, model.MaxCapacityResult.Capacity, 3)
         Assert.Equal(71, model.MaxCapacityResult.SelectedDuty)
+
+        ' With the load inside the tipping line the table sets no limit, and the bucket lift
+        ' point's rated maximum, 6000, still caps it.
+        tipping = New TippingDataAccess()
+        For Each slew As Double In {0, 180}
+            tipping.AddRecordToData(EFileTypes.ETippingCalibrationRadial, New TippingTypes.TippingCalibrationRecord With {
+                .IsRoad = 1, .NominalSlew = slew, .Slew = slew, .Tipload = 2000, .LineR = 20000})
+        Next
+        model = GetMachineModel(tipping)
+        model.CalculateArmHeightSolutionForBoomAngles({0, 0, 0, 0})
+        model.CalculateMaxCapSolutionForBoomAngles({0, 0, 0, 0})
+        Assert.Equal(6000, model.MaxCapacityResult.Capacity, 3)
     End Sub
 
 End Class

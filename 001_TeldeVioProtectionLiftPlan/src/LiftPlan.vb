@@ -432,10 +432,14 @@ Partial Public Class LiftPlan
             _machineModel.SetSlewSensor(CDbl(slewInt))
             safeAngle = IsSafeLiftForCantGradRadiusHeight(slewInt)
 
-            ' An arc closes on the first unsafe angle or on the last requested angle. The last
-            ' angle is added to the arc only if it is safe. Stored angles are wrapped, so
+            ' An arc closes on the first unsafe angle or on the last requested angle. A safe last
+            ' angle ends the open arc, or opens one of its own. Stored angles are wrapped, so
             ' unwrapped 350..370 is reported as 350..10, with MinAngle greater than MaxAngle.
             If Not safeAngle Or unWrappedSlew = displayableArc.MaxAngle Then
+                If safeAngle And Not rangeFound Then
+                    slewRequests.MinAngle = slewInt
+                    rangeFound = True
+                End If
                 If rangeFound Then
                     If (safeAngle) Then
                         slewRequests.MaxAngle = slewInt

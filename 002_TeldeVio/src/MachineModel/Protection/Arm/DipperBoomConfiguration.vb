@@ -19,15 +19,14 @@ Namespace MachineModel.Protection.Arm
         End Sub
 #End Region
 
-        Public ReadOnly Property Alp1 As VerticalPoint
+        Public ReadOnly Property Alp1 As VerticalPoint Implements IBoomConfigurations.Alp1
             Get
-                ' Alp1 and Alp2 are not on IBoomConfigurations. They are the same points
-                ' BoomAngleSolutions uses for Hook_Point1 and Hook_Point2.
+                ' The same points BoomAngleSolutions uses for Hook_Point1 and Hook_Point2.
                 Return New VerticalPoint(_armConfigurations.LiftPointDipperAlpX, _armConfigurations.LiftPointDipperAlpY)
             End Get
         End Property
 
-        Public ReadOnly Property Alp2 As VerticalPoint
+        Public ReadOnly Property Alp2 As VerticalPoint Implements IBoomConfigurations.Alp2
             Get
                 Return New VerticalPoint(_armConfigurations.LiftPointDipperAlp2X, _armConfigurations.LiftPointDipperAlp2Y) 
             End Get

@@ -25,14 +25,14 @@ Namespace MachineModel.Protection.Arm
             End Get
         End Property
 
-        Public ReadOnly Property Alp1 As VerticalPoint
+        Public ReadOnly Property Alp1 As VerticalPoint Implements IBoomConfigurations.Alp1
             Get
                 ' Zero points because loads are not hung from the fore section.
                 Return New VerticalPoint(0, 0)
             End Get
         End Property
 
-        Public ReadOnly Property Alp2 As VerticalPoint
+        Public ReadOnly Property Alp2 As VerticalPoint Implements IBoomConfigurations.Alp2
             Get
                 Return New VerticalPoint(0, 0)
             End Get

@@ -12,6 +12,8 @@ Namespace MachineModel.Protection.Arm
         ReadOnly Property HeadLength As Integer
 
         ReadOnly Property MonoBoomBendAtZeroDegrees As VerticalPoint
+        ReadOnly Property Alp1 As VerticalPoint
+        ReadOnly Property Alp2 As VerticalPoint
 
         ''' <summary>Gets the position of the pin to pin CoG at zero degrees.</summary>
         ReadOnly Property PinToPinCoGAtZeroDegrees As CoG

@@ -18,14 +18,14 @@ Namespace MachineModel.Protection.Arm
         End Sub
 #End Region
 
-        Public ReadOnly Property Alp1 As VerticalPoint
+        Public ReadOnly Property Alp1 As VerticalPoint Implements IBoomConfigurations.Alp1
             Get
                 ' Same points AltDipperLiftPoints uses for Hook_Point1 and Hook_Point2.
                 Return New VerticalPoint(_armConfigurations.LiftPointAltDipperAlpX, _armConfigurations.LiftPointAltDipperAlpY)
             End Get
         End Property
 
-        Public ReadOnly Property Alp2 As VerticalPoint
+        Public ReadOnly Property Alp2 As VerticalPoint Implements IBoomConfigurations.Alp2
             Get
                 Return New VerticalPoint(_armConfigurations.LiftPointAltDipperAlp2X, _armConfigurations.LiftPointAltDipperAlp2Y)
             End Get

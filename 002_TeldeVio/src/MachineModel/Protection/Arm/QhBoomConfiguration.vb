@@ -18,13 +18,13 @@ Namespace MachineModel.Protection.Arm
         End Sub
 #End Region
 
-        Public ReadOnly Property Alp1 As VerticalPoint
+        Public ReadOnly Property Alp1 As VerticalPoint Implements IBoomConfigurations.Alp1
             Get
                 Return New VerticalPoint(0, 0)
             End Get
         End Property
 
-        Public ReadOnly Property Alp2 As VerticalPoint
+        Public ReadOnly Property Alp2 As VerticalPoint Implements IBoomConfigurations.Alp2
             Get
                 Return New VerticalPoint(0, 0)
             End Get

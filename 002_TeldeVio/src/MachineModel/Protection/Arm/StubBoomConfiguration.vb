@@ -23,13 +23,13 @@ Namespace MachineModel.Protection.Arm
         End Sub
 #End Region
 
-        Public ReadOnly Property Alp1 As Support.VerticalPoint
+        Public ReadOnly Property Alp1 As Support.VerticalPoint Implements IBoomConfigurations.Alp1
             Get
                 Return New VerticalPoint(0,0)
             End Get
         End Property
 
-        Public ReadOnly Property Alp2 As Support.VerticalPoint
+        Public ReadOnly Property Alp2 As Support.VerticalPoint Implements IBoomConfigurations.Alp2
             Get
                 Return New VerticalPoint(0, 0)
             End Get

@@ -274,10 +274,13 @@ Public Class MaxCapacity
 
     ''' <summary>
     ''' Each attachment and extension cap only lowers the rated capacity, so their order among
-    ''' themselves does not change the result. The steps from the 99999 test on work on what those
-    ''' caps left.
+    ''' themselves does not change the result. They work on what the 99999 test left.
     ''' </summary>
     Private Sub ApplyMaxCapFactors()
+        ' A selected capacity of 99999 or more counts as unlimited and is rated 99950, before the
+        ' caps below, so the error and attachment limits still apply to it.
+        If _selectedMaxCapacity >= 99999 Then _ratedCapacity = 99950
+
         AppliedLowRatedErrorCapacity()
         ApplyOffsetOrSwingBoomCap()
         ApplyZBoomCap()
@@ -295,10 +298,6 @@ Public Class MaxCapacity
         End If
 
         ApplyDipperExtensionCap()
-
-        ' Set after the caps above, so a selected capacity of 99999 or more yields 99950 whatever
-        ' they left. Only the margin and dual-cylinder steps can lower it further.
-        If _selectedMaxCapacity >= 99999 Then _ratedCapacity = 99950
 
         ApplyRatedMarginCap()
         ApplyDualHydraulicLiftCylinderCap()
