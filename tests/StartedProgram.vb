@@ -9,6 +9,7 @@ Imports GarneRo
 ''' (Ok or Yes); a passcode prompt gets the passcode. Tests run their steps on that thread with Run.
 ''' </summary>
 Public Class StartedProgram
+    Implements IDisposable
 
     Public Const Passcode As String = "170349"
     Public ReadOnly Messages As New List(Of String)
@@ -76,5 +77,13 @@ Public Class StartedProgram
     Public Shared Function OpenForm(Of T As Form)() As T
         Return Application.OpenForms.OfType(Of T)().FirstOrDefault()
     End Function
+
+    ''' <summary>
+    ''' Ends the program's thread before the tests' domain unloads, which would abort it mid-paint.
+    ''' </summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Run(Sub() Application.ExitThread())
+        _thread.Join()
+    End Sub
 
 End Class
